@@ -48,7 +48,7 @@ Partial Public Class frmMainClass
             ' through 3.
             For aNumber = 0 To SurveyQ(CurrentQuestion).index
 
-                lblAnswer.Text = SurveyQ(CurrentQuestion).Answers(aNumber)
+                lblAnswer.Text = SurveyQ(CurrentQuestion).Answer(aNumber)
                 Dim aSize As SizeF
                 ' Answers wrap at 184, the narrowest width used here.
                 aSize = e.Graphics.MeasureString(lblAnswer.Text, lblAnswer.Font, 184)
@@ -181,7 +181,7 @@ Partial Public Class frmMainClass
                 intAnswers(aNumber) = SurveyQ(aNumber).index
                 ' Each of the index + 1 answers holds four fields in this order.
                 For aList = 0 To SurveyQ(aNumber).index
-                    SurveyQ(aNumber).Answers(aList) = r.ReadString
+                    SurveyQ(aNumber).Answer(aList) = r.ReadString
                     SurveyQ(aNumber).AnswerNext(aList) = r.ReadInt32
                     SurveyQ(aNumber).AnswerValue(aList) = r.ReadString
                     SurveyQ(aNumber).AnswerHeight(aList) = r.ReadInt32
@@ -189,9 +189,9 @@ Partial Public Class frmMainClass
                 ' True/False answer text is always replaced on load, and slot 0 is left as read.
                 ' "NOT SURE" is set only when index is exactly 3.
                 If SurveyQ(aNumber).QType = QType.TrueFalse Then
-                    SurveyQ(aNumber).Answers(1) = "TRUE"
-                    SurveyQ(aNumber).Answers(2) = "FALSE"
-                    If SurveyQ(aNumber).index = 3 Then SurveyQ(aNumber).Answers(3) = "NOT SURE"
+                    SurveyQ(aNumber).Answer(1) = "TRUE"
+                    SurveyQ(aNumber).Answer(2) = "FALSE"
+                    If SurveyQ(aNumber).index = 3 Then SurveyQ(aNumber).Answer(3) = "NOT SURE"
 
                 End If
 

@@ -35,14 +35,14 @@ Partial Public Class frmMainClass
 		Dim temp As Factory._CbxNextQ
 		temp = sender
 		If bolFileOpen = False Then
-			SurveyQ(CurrentQuestion).set_AnswerNext(CInt(temp.Index), temp.SelectedIndex)
+			SurveyQ(CurrentQuestion).AnswerNext(CInt(temp.Index)) = temp.SelectedIndex
 		End If
 	End Sub
 	Private Sub txtValue_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 		Dim temp As Factory._TxtValue
 		temp = sender
 		If bolFileOpen = False Then
-			SurveyQ(CurrentQuestion).set_AnswerValue(CInt(temp.Index), temp.Text)
+			SurveyQ(CurrentQuestion).AnswerValue(CInt(temp.Index)) = temp.Text
 		End If
 	End Sub
 	Private Sub txtPrompt_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrompt.TextChanged
@@ -52,7 +52,7 @@ Partial Public Class frmMainClass
 	End Sub
 	Private Sub cbxNextQFillIn_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQFillIn.SelectedIndexChanged
 		If bolFileOpen = False Then
-			SurveyQ(CurrentQuestion).set_AnswerNext(1, cbxNextQFillIn.SelectedIndex)
+			SurveyQ(CurrentQuestion).AnswerNext(1) = cbxNextQFillIn.SelectedIndex
 		End If
 	End Sub
 	Private Sub txtLabel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLabel.TextChanged
@@ -61,13 +61,13 @@ Partial Public Class frmMainClass
 		End If
 	End Sub
 	Private Sub cbxNextQLabel_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQLabel.SelectedIndexChanged
-		If bolFileOpen = False Then SurveyQ(CurrentQuestion).set_AnswerNext(1, cbxNextQLabel.SelectedIndex)
+		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(1) = cbxNextQLabel.SelectedIndex
 	End Sub
 	Private Sub cbxNextQTrue_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQTrue.SelectedIndexChanged
-		If bolFileOpen = False Then SurveyQ(CurrentQuestion).set_AnswerNext(1, cbxNextQTrue.SelectedIndex)
+		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(1) = cbxNextQTrue.SelectedIndex
 	End Sub
 	Private Sub cbxNextQFalse_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQFalse.SelectedIndexChanged
-		If bolFileOpen = False Then SurveyQ(CurrentQuestion).set_AnswerNext(2, cbxNextQFalse.SelectedIndex)
+		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(2) = cbxNextQFalse.SelectedIndex
 	End Sub
 	Private Sub cbxContinue_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxContinue.CheckedChanged
 		If cbxContinue.Checked = True And (SurveyQ(CurrentQuestion).QType = QType.MultipleChoiceChooseOne Or SurveyQ(CurrentQuestion).QType = QType.MultipleChoiceChooseMultiple) Then
@@ -83,28 +83,28 @@ Partial Public Class frmMainClass
 
     End Sub
 	Private Sub cbxNextQMatrix2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQMatrix2.SelectedIndexChanged
-		If bolFileOpen = False Then SurveyQ(CurrentQuestion).set_AnswerNext(2, cbxNextQMatrix2.SelectedIndex)
+		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(2) = cbxNextQMatrix2.SelectedIndex
 	End Sub
 	Private Sub cbxNextQMatrix_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQMatrix.SelectedIndexChanged
-		If bolFileOpen = False Then SurveyQ(CurrentQuestion).set_AnswerNext(1, cbxNextQMatrix.SelectedIndex)
+		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(1) = cbxNextQMatrix.SelectedIndex
 	End Sub
 	Private Sub cbxNextQNotSure_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQNotSure.SelectedIndexChanged
-		If bolFileOpen = False Then SurveyQ(CurrentQuestion).set_AnswerNext(1, cbxNextQNotSure.SelectedIndex)
+		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(1) = cbxNextQNotSure.SelectedIndex
 	End Sub
 	Private Sub cbxPageBrk_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxPageBrk.CheckedChanged
 		SurveyQ(CurrentQuestion).PageBrk = cbxPageBrk.Checked
 	End Sub
 	Private Sub txtValueTrue_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtValueTrue.TextChanged
-		SurveyQ(CurrentQuestion).set_AnswerValue(1, txtValueTrue.Text)
+		SurveyQ(CurrentQuestion).AnswerValue(1) = txtValueTrue.Text
 	End Sub
 	''' <summary>
 	''' True is slot 1, False slot 2 and Not Sure slot 3.
 	''' </summary>
 	Private Sub txtValueFalse_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtValueFalse.TextChanged
-		SurveyQ(CurrentQuestion).set_AnswerValue(2, txtValueFalse.Text)
+		SurveyQ(CurrentQuestion).AnswerValue(2) = txtValueFalse.Text
 	End Sub
 	Private Sub txtValueNotSure_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtValueNotSure.TextChanged
-		SurveyQ(CurrentQuestion).set_AnswerValue(3, txtValueNotSure.Text)
+		SurveyQ(CurrentQuestion).AnswerValue(3) = txtValueNotSure.Text
 	End Sub
 	Private Sub cbxAdmin_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxAdmin.CheckedChanged
 		SurveyQ(CurrentQuestion).AdminPage = cbxAdmin.Checked
@@ -113,8 +113,8 @@ Partial Public Class frmMainClass
         ' TextBox1 holds the zero-based list selection as text. Answer slots are one-based, so
         ' every use adds 1: the third item (2) maps to slot 3. -1 means nothing is selected.
         TextBox1.Text = cbxList.SelectedIndex
-        cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).get_AnswerNext(Val(TextBox1.Text) + 1)
-		txtValueList.Text = SurveyQ(CurrentQuestion).get_AnswerValue(Val(TextBox1.Text) + 1)
+        cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(Val(TextBox1.Text) + 1)
+		txtValueList.Text = SurveyQ(CurrentQuestion).AnswerValue(Val(TextBox1.Text) + 1)
 	End Sub
 	Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
 		If cbxList.Text = "" Then
@@ -126,8 +126,8 @@ Partial Public Class frmMainClass
 				cbxList.Items.Item(0) = cbxList.Text
 				SurveyQ(CurrentQuestion)(1) = cbxList.Text
                 ' A new answer's next question starts as the current question.
-                SurveyQ(CurrentQuestion).set_AnswerNext(1, Str(CurrentQuestion))
-                SurveyQ(CurrentQuestion).set_AnswerValue(1, cbxList.Text)
+                SurveyQ(CurrentQuestion).AnswerNext(1) = Str(CurrentQuestion)
+                SurveyQ(CurrentQuestion).AnswerValue(1) = cbxList.Text
 			Else 'otherwise add a new answer
 				cbxList.Items.Add(cbxList.Text)
 				' The item count is the answer count, so the new answer goes into the slot equal
@@ -137,10 +137,10 @@ Partial Public Class frmMainClass
 				txtAnswers.Text = intAnswers(CurrentQuestion)
 				txtValueList.Text = ""
 				SurveyQ(CurrentQuestion)((intAnswers(CurrentQuestion))) = cbxList.Text
-                SurveyQ(CurrentQuestion).set_AnswerNext((intAnswers(CurrentQuestion)), Str(CurrentQuestion))
-                SurveyQ(CurrentQuestion).set_AnswerValue((intAnswers(CurrentQuestion)), cbxList.Text)
+                SurveyQ(CurrentQuestion).AnswerNext((intAnswers(CurrentQuestion))) = Str(CurrentQuestion)
+                SurveyQ(CurrentQuestion).AnswerValue((intAnswers(CurrentQuestion))) = cbxList.Text
 			End If
-			cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).get_AnswerNext(intAnswers(CurrentQuestion))
+			cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(intAnswers(CurrentQuestion))
 			cbxList.Focus()
 		End If
 	End Sub
@@ -153,8 +153,8 @@ Partial Public Class frmMainClass
 			' into 2 and 3, and index becomes 3.
 			For i = Val(TextBox1.Text) + 1 To SurveyQ(CurrentQuestion).index - 1
 				SurveyQ(CurrentQuestion)(i) = SurveyQ(CurrentQuestion)(i + 1)
-				SurveyQ(CurrentQuestion).set_AnswerNext(i, SurveyQ(CurrentQuestion).get_AnswerNext(i + 1))
-                SurveyQ(CurrentQuestion).set_AnswerValue(i, SurveyQ(CurrentQuestion).get_AnswerValue(i + 1))
+				SurveyQ(CurrentQuestion).AnswerNext(i) = SurveyQ(CurrentQuestion).AnswerNext(i + 1)
+                SurveyQ(CurrentQuestion).AnswerValue(i) = SurveyQ(CurrentQuestion).AnswerValue(i + 1)
 			Next
 			cbxList.Items.RemoveAt(Int(TextBox1.Text))
 			SurveyQ(CurrentQuestion).index = SurveyQ(CurrentQuestion).index - 1
@@ -187,16 +187,16 @@ Partial Public Class frmMainClass
 	Private Sub cbxNextQList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQList.SelectedIndexChanged
         ' Links and values are written only while a list item is selected.
         If cbxList.SelectedIndex > -1 Then
-            SurveyQ(CurrentQuestion).set_AnswerNext(Val(TextBox1.Text) + 1, cbxNextQList.SelectedIndex)
+            SurveyQ(CurrentQuestion).AnswerNext(Val(TextBox1.Text) + 1) = cbxNextQList.SelectedIndex
         End If
     End Sub
 	Private Sub txtValueList_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtValueList.TextChanged
 		If cbxList.SelectedIndex > -1 Then
 			' An empty value is stored as "N/A" rather than as an empty string.
 			If txtValueList.Text = "" Then
-                SurveyQ(CurrentQuestion).set_AnswerValue(Val(TextBox1.Text) + 1, "N/A")
+                SurveyQ(CurrentQuestion).AnswerValue(Val(TextBox1.Text) + 1) = "N/A"
 			Else
-                SurveyQ(CurrentQuestion).set_AnswerValue(Val(TextBox1.Text) + 1, txtValueList.Text)
+                SurveyQ(CurrentQuestion).AnswerValue(Val(TextBox1.Text) + 1) = txtValueList.Text
 			End If
 		End If
 	End Sub
@@ -210,21 +210,21 @@ Partial Public Class frmMainClass
             ' Combo items are zero-based and answer slots one-based, so slot i belongs to list
             ' item i - 1, the item moving down. Example: selecting the third item (i = 2) swaps
             ' slots 2 and 3.
-            j = SurveyQ(CurrentQuestion).get_AnswerNext(i)      'its linking question
-            k = SurveyQ(CurrentQuestion).get_AnswerValue(i)      'its value
+            j = SurveyQ(CurrentQuestion).AnswerNext(i)      'its linking question
+            k = SurveyQ(CurrentQuestion).AnswerValue(i)      'its value
             cbxList.Items.Item(i - 1) = cbxList.Items.Item(i) 'move the item below up
             cbxList.Items.Item(i) = l                         'replace it below
             SurveyQ(CurrentQuestion)(i) = SurveyQ(CurrentQuestion)(i + 1)                          'the answer item below
-            SurveyQ(CurrentQuestion).set_AnswerNext(i, SurveyQ(CurrentQuestion).get_AnswerNext(i + 1))                          'the answer item below
-            SurveyQ(CurrentQuestion).set_AnswerValue(i, SurveyQ(CurrentQuestion).get_AnswerValue(i + 1))                          'the answer item below
+            SurveyQ(CurrentQuestion).AnswerNext(i) = SurveyQ(CurrentQuestion).AnswerNext(i + 1)                          'the answer item below
+            SurveyQ(CurrentQuestion).AnswerValue(i) = SurveyQ(CurrentQuestion).AnswerValue(i + 1)                          'the answer item below
             SurveyQ(CurrentQuestion)(i + 1) = l                                         'replace it below
-            SurveyQ(CurrentQuestion).set_AnswerNext(i + 1, j)
-            SurveyQ(CurrentQuestion).set_AnswerValue(i + 1, k)
+            SurveyQ(CurrentQuestion).AnswerNext(i + 1) = j
+            SurveyQ(CurrentQuestion).AnswerValue(i + 1) = k
             ' Changing the selection fires cbxList_SelectedIndexChanged, which points TextBox1 at
             ' the moved item before its link and value are shown.
             cbxList.SelectedIndex = i - 1                                     'keep it selected
-            cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).get_AnswerNext(i)
-            txtValueList.Text = SurveyQ(CurrentQuestion).get_AnswerValue(i)
+            cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(i)
+            txtValueList.Text = SurveyQ(CurrentQuestion).AnswerValue(i)
             cbxList.Focus()
         End If
     End Sub
@@ -304,7 +304,7 @@ Partial Public Class frmMainClass
 	Private Sub txtLengthFillIn_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLengthFillIn.Leave
 		If bolFileOpen = False Then
             ' The fill-in length is kept in answer value slot 0.
-            SurveyQ(CurrentQuestion).set_AnswerValue(0, txtLengthFillIn.Text)
+            SurveyQ(CurrentQuestion).AnswerValue(0) = txtLengthFillIn.Text
 			If Len(txtPrompt.Text) > Val(txtLengthFillIn.Text) Then
 				' Example: a length of 10 cuts a 14-character prompt to its first 10 characters.
 				' This fires txtPrompt_TextChanged, which stores the shortened prompt.
@@ -366,8 +366,8 @@ Partial Public Class frmMainClass
         ' Any answer that jumped to the copied or cut question now jumps to its pasted position.
         ' The loop runs from slot 0 up to and including index.
         For i = 0 To SurveyQ(CurrentQuestion).index
-            If SurveyQ(CurrentQuestion).get_AnswerNext(i) = intCutSrc Then
-                SurveyQ(CurrentQuestion).set_AnswerNext(i, CurrentQuestion)
+            If SurveyQ(CurrentQuestion).AnswerNext(i) = intCutSrc Then
+                SurveyQ(CurrentQuestion).AnswerNext(i) = CurrentQuestion
             End If
         Next
         ' A cut keeps the source's QID and then calls MoveDownOne on the source. Clearing the flag
@@ -462,7 +462,7 @@ Partial Public Class frmMainClass
         ' tab's TabIndex plus 1 is used as the answer number.
         If TabMultipleChoice.TabCount > 0 And TabMultipleChoice.Visible = True Then
             If IsNothing(TabMultipleChoice.SelectedTab) = False Then
-                myFactory.get_txtAnswer(TabMultipleChoice.SelectedTab.TabIndex + 1).Focus()
+                myFactory.txtAnswer(TabMultipleChoice.SelectedTab.TabIndex + 1).Focus()
             End If
         End If
 	End Sub

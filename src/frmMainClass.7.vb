@@ -378,11 +378,11 @@ Partial Public Class frmMainClass
         SurveyQ(j).CheckBox = False
         SurveyQ(j).index = 1
         intAnswers(j) = 1
-        SurveyQ(j).AnswerOptions(1) = ""
+        SurveyQ(j).Answer(1) = ""
         SurveyQ(j).AnswerValue(1) = ""
         ' A target equal to j is the value the print routine treats as no jump.
         SurveyQ(j).AnswerNext(1) = j
-        SurveyQ(j).AnswerOptions(0) = ""
+        SurveyQ(j).Answer(0) = ""
         SurveyQ(j).AnswerValue(0) = ""
         SurveyQ(j).AnswerNext(0) = j
 
@@ -438,7 +438,7 @@ Partial Public Class frmMainClass
             streamOut.Write(SurveyQ(qnum).index)
 
             For p = 0 To SurveyQ(qnum).index
-                streamOut.Write(SurveyQ(qnum).AnswerOptions(p))
+                streamOut.Write(SurveyQ(qnum).Answer(p))
                 streamOut.Write(SurveyQ(qnum).AnswerNext(p))
                 streamOut.Write(SurveyQ(qnum).AnswerValue(p))
                 streamOut.Write(SurveyQ(qnum).AnswerHeight(p))

@@ -1,0 +1,106 @@
+Imports System.Reflection
+
+''' <summary>
+''' Test helper: builds the main form as Sub Main does, with module Variables as a new run of the
+''' program has it, and answers the modal dialogs that the program opens.
+''' </summary>
+Module Ui
+    ''' <summary>
+    ''' The text of each message box answered since the last call of AnswerDialogs.
+    ''' </summary>
+    Public Messages As New List(Of String)
+    Private pending As New Queue(Of String)
+    Private WithEvents answerTimer As Timer
+
+    Public Function NewMainForm() As frmMainClass
+        intQuestions = 0
+        CurrentQuestion = 0
+        intLastMatrixHeader = 0
+        intAnswers = Nothing
+        dirty = False
+        m_binaryFile = Nothing
+        m_adminFile = Nothing
+        bolCutCopy = False
+        Dim f As New frmMainClass
+        f.Show()
+        f.Activate()
+        Pump()
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' File > New, the title, and the number of questions typed into its box, which is then left.
+    ''' </summary>
+    Public Function NewSurvey(ByVal n As Integer) As frmMainClass
+        Dim f As frmMainClass = NewMainForm()
+        f.mnuFileNew.PerformClick()
+        f.txtSurveyTitle.Text = "Survey"
+        f.txtQuestions.Focus()
+        f.txtQuestions.Text = CStr(n)
+        f.txtSurveyTitle.Focus()
+        Pump()
+        Return f
+    End Function
+
+    Public Sub Done(ByVal f As Form)
+        dirty = False
+        f.Dispose()
+        Pump(50)
+    End Sub
+
+    Public Sub Pump(Optional ByVal ms As Integer = 200)
+        Dim t As Date = Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Now < t
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal dialogs in order: a button's text, or for a file dialog the file name.
+    ''' </summary>
+    Public Sub AnswerDialogs(ByVal ParamArray answers() As String)
+        pending = New Queue(Of String)(answers)
+        Messages.Clear()
+        If answerTimer Is Nothing Then answerTimer = New Timer With {.Interval = 100}
+        answerTimer.Start()
+    End Sub
+
+    Private Sub answerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerTimer.Tick
+        For Each f As Form In Application.OpenForms
+            If f.Modal AndAlso f.Visible Then
+                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(f)))
+                ' A dialog that the test did not expect is closed, so the test fails instead of waiting.
+                If pending.Count = 0 Then
+                    f.Close()
+                    Exit For
+                End If
+                Dim reply As String = pending.Dequeue()
+                Dim fileName As ComboBox = Find(Of ComboBox)(f, Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                If fileName IsNot Nothing Then
+                    fileName.Text = reply
+                    reply = "Open|Save"
+                End If
+                Find(Of Button)(f, Function(b) reply.Split("|"c).Contains(b.Text.Replace("&", ""))).PerformClick()
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A file name in the temporary folder that no file has yet.
+    ''' </summary>
+    Public Function NewFileName(ByVal extension As String) As String
+        Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & extension)
+    End Function
+
+    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal test As Func(Of T, Boolean)) As T
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T AndAlso test(CType(c, T)) Then Return CType(c, T)
+            Dim inner As T = Find(Of T)(c, test)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+End Module
