@@ -351,6 +351,8 @@ Partial Public Class frmMainClass
     Private Sub mnuEditInsert_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditInsert.Click
         Dim aNumber As Integer
         aNumber = AddNewQuestion(CurrentQuestion)
+        ' 0 means AddNewQuestion refused at the demo limit, so nothing is inserted.
+        If aNumber = 0 Then Exit Sub
         MoveUpOne(aNumber)
         ClearQuestion(aNumber)
         gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
@@ -613,8 +615,8 @@ Partial Public Class frmMainClass
 
         If result = DialogResult.OK Then
             Dim aArray() As String
-            ' Only the file name after the last backslash is kept; the folder is dropped.
-            aArray = Split(OpenFileDialog1.FileName, "\")
+            ' Only the file name after the last directory separator is kept; the folder is dropped.
+            aArray = Split(OpenFileDialog1.FileName, Path.DirectorySeparatorChar)
             txtQuestionSound.Text = aArray(UBound(aArray))
             SurveyQ(CurrentQuestion).SoundName = txtQuestionSound.Text
         End If

@@ -125,8 +125,9 @@ Partial Public Class frmMainClass
 			If cbxList.Items.Item(0) = "" Then 'If empty you are editing the question
 				cbxList.Items.Item(0) = cbxList.Text
 				SurveyQ(CurrentQuestion)(1) = cbxList.Text
-                ' A new answer's next question starts as the current question.
-                SurveyQ(CurrentQuestion).AnswerNext(1) = Str(CurrentQuestion)
+                ' A new answer's next question starts as the current question, which selects the
+                ' question after it; the last question's answers lead nowhere (0).
+                SurveyQ(CurrentQuestion).AnswerNext(1) = Str(CurrentQuestion Mod intQuestions)
                 SurveyQ(CurrentQuestion).AnswerValue(1) = cbxList.Text
 			Else 'otherwise add a new answer
 				cbxList.Items.Add(cbxList.Text)
@@ -137,7 +138,7 @@ Partial Public Class frmMainClass
 				txtAnswers.Text = intAnswers(CurrentQuestion)
 				txtValueList.Text = ""
 				SurveyQ(CurrentQuestion)((intAnswers(CurrentQuestion))) = cbxList.Text
-                SurveyQ(CurrentQuestion).AnswerNext((intAnswers(CurrentQuestion))) = Str(CurrentQuestion)
+                SurveyQ(CurrentQuestion).AnswerNext((intAnswers(CurrentQuestion))) = Str(CurrentQuestion Mod intQuestions)
                 SurveyQ(CurrentQuestion).AnswerValue((intAnswers(CurrentQuestion))) = cbxList.Text
 			End If
 			cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(intAnswers(CurrentQuestion))
@@ -225,6 +226,31 @@ Partial Public Class frmMainClass
             cbxList.SelectedIndex = i - 1                                     'keep it selected
             cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(i)
             txtValueList.Text = SurveyQ(CurrentQuestion).AnswerValue(i)
+            cbxList.Focus()
+        End If
+    End Sub
+	Private Sub btnMoveDn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMoveDn.Click
+		Dim i, j As Integer
+		Dim l, k As String
+
+        i = cbxList.SelectedIndex
+        If i > -1 And i < cbxList.Items.Count - 1 Then
+            l = cbxList.Items.Item(i + 1) 'the item to be moved up
+            ' The mirror of Move Up: list item i + 1 is answer slot i + 2. Example: selecting the
+            ' first item (i = 0) swaps slots 1 and 2.
+            j = SurveyQ(CurrentQuestion).AnswerNext(i + 2)      'its linking question
+            k = SurveyQ(CurrentQuestion).AnswerValue(i + 2)      'its value
+            cbxList.Items.Item(i + 1) = cbxList.Items.Item(i) 'move the selected item down
+            cbxList.Items.Item(i) = l                         'replace it above
+            SurveyQ(CurrentQuestion)(i + 2) = SurveyQ(CurrentQuestion)(i + 1)                          'the answer item above
+            SurveyQ(CurrentQuestion).AnswerNext(i + 2) = SurveyQ(CurrentQuestion).AnswerNext(i + 1)                          'the answer item above
+            SurveyQ(CurrentQuestion).AnswerValue(i + 2) = SurveyQ(CurrentQuestion).AnswerValue(i + 1)                          'the answer item above
+            SurveyQ(CurrentQuestion)(i + 1) = l                                         'replace it above
+            SurveyQ(CurrentQuestion).AnswerNext(i + 1) = j
+            SurveyQ(CurrentQuestion).AnswerValue(i + 1) = k
+            cbxList.SelectedIndex = i + 1                                     'keep it selected
+            cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(i + 2)
+            txtValueList.Text = SurveyQ(CurrentQuestion).AnswerValue(i + 2)
             cbxList.Focus()
         End If
     End Sub
@@ -359,6 +385,8 @@ Partial Public Class frmMainClass
 
     Private Sub mnuEditPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditPaste.Click
         Dim i As Integer
+        ' Paste opens a slot as Insert Question does; at the demo limit nothing is pasted.
+        If AddNewQuestion(CurrentQuestion) = 0 Then Exit Sub
         MoveUpOne(CurrentQuestion)
         SurveyQ(CurrentQuestion).SetEqualTo(ClipboardQuestion)
         ' Example: with intQuestions = 12 the pasted question gets QID "Q012".
@@ -370,10 +398,13 @@ Partial Public Class frmMainClass
                 SurveyQ(CurrentQuestion).AnswerNext(i) = CurrentQuestion
             End If
         Next
-        ' A cut keeps the source's QID and then calls MoveDownOne on the source. Clearing the flag
-        ' makes a second paste of the same clipboard act as a copy.
+        ' A cut keeps the source's QID and then takes the source out as Delete Question does; a
+        ' source at or after the paste position is one higher now. Clearing the flag makes a second
+        ' paste of the same clipboard act as a copy.
         If bolCutCopy = True Then
+            If intCutSrc >= CurrentQuestion Then intCutSrc = intCutSrc + 1
             SurveyQ(CurrentQuestion).QID = SurveyQ(intCutSrc).QID
+            intQuestions = intQuestions - 1
             MoveDownOne(intCutSrc)
             bolCutCopy = False
         End If
@@ -457,7 +488,7 @@ Partial Public Class frmMainClass
 		cbxQ2Logic.Text = ""
 	End Sub
 	
-	Private Sub TabMultipleChoice_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TabMultipleChoice_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TabMultipleChoice.SelectedIndexChanged
         ' Focus moves only when tabs exist, the control is visible and a tab is selected. The
         ' tab's TabIndex plus 1 is used as the answer number.
         If TabMultipleChoice.TabCount > 0 And TabMultipleChoice.Visible = True Then

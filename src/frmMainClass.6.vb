@@ -331,9 +331,9 @@ Partial Public Class frmMainClass
                 cbxList.SelectedIndex = -1
                 Me.TextBox1.Text = "-1"
                 ' The list defaults to position CurrentQuestion, which is the question after this
-                ' one. For example, CurrentQuestion = 4 selects SurveyQ(5).QID. This needs
-                ' CurrentQuestion to be less than intQuestions, or the assignment throws.
-                cbxNextQList.SelectedIndex = CurrentQuestion
+                ' one. For example, CurrentQuestion = 4 selects SurveyQ(5).QID. The last question's
+                ' answers lead nowhere, so it selects position 0.
+                cbxNextQList.SelectedIndex = CurrentQuestion Mod intQuestions
                 txtValueList.Text = ""
 
                 gpbList.Visible = True

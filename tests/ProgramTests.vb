@@ -59,27 +59,4 @@ Public Class ProgramTests
         Assert.Contains("LogicQ=2,>,5,Too many", before)
         Done(f)
     End Sub
-
-    ''' <summary>
-    ''' The text box of answer j on the multiple-choice tabs.
-    ''' </summary>
-    Public Function AnswerBox(ByVal f As frmMainClass, ByVal j As Integer) As TextBox
-        Return Find(Of Factory._TxtAnswer)(f.TabMultipleChoice.TabPages(j - 1), Function(c) True)
-    End Function
-
-    ''' <summary>
-    ''' The questions as text: ID, type, text, and each answer's text, next question and value.
-    ''' </summary>
-    Public Function Describe() As String
-        Dim s As String = ""
-        For i As Integer = 1 To intQuestions
-            Dim q As Question = SurveyQ(i)
-            s &= q.QID & "|" & q.QType.ToString() & "|" & q.a & "|LogicQ=" & q.LogicQ & "," & q.LogicCompare & "," & q.LogicConst & "," & q.LogicPrompt
-            For j As Integer = 0 To q.index
-                s &= "|" & q(j) & ">" & q.AnswerNext(j) & "=" & q.AnswerValue(j)
-            Next
-            s &= vbLf
-        Next
-        Return s
-    End Function
 End Class

@@ -95,6 +95,29 @@ Module Ui
         Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & extension)
     End Function
 
+    ''' <summary>
+    ''' The text box of answer j on the multiple-choice tabs.
+    ''' </summary>
+    Public Function AnswerBox(ByVal f As frmMainClass, ByVal j As Integer) As TextBox
+        Return Find(Of Factory._TxtAnswer)(f.TabMultipleChoice.TabPages(j - 1), Function(c) True)
+    End Function
+
+    ''' <summary>
+    ''' The questions as text: ID, type, text, and each answer's text, next question and value.
+    ''' </summary>
+    Public Function Describe() As String
+        Dim s As String = ""
+        For i As Integer = 1 To intQuestions
+            Dim q As Question = SurveyQ(i)
+            s &= q.QID & "|" & q.QType.ToString() & "|" & q.a & "|LogicQ=" & q.LogicQ & "," & q.LogicCompare & "," & q.LogicConst & "," & q.LogicPrompt
+            For j As Integer = 0 To q.index
+                s &= "|" & q(j) & ">" & q.AnswerNext(j) & "=" & q.AnswerValue(j)
+            Next
+            s &= vbLf
+        Next
+        Return s
+    End Function
+
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal test As Func(Of T, Boolean)) As T
         For Each c As Control In parent.Controls
             If TypeOf c Is T AndAlso test(CType(c, T)) Then Return CType(c, T)
