@@ -258,12 +258,15 @@ Partial Public Class frmMainClass
                     SurveyQ(CurrentQuestion).Answer(2) = "FALSE"
                     SurveyQ(CurrentQuestion).Answer(3) = "NOT SURE"
                     ' The codes are only filled in when the first code is empty, so codes the user
-                    ' already set are kept. The answer texts are always overwritten.
+                    ' already set are kept. The answer texts are always overwritten. The Not Sure
+                    ' code is also filled in alone, when Not Sure is ticked after True and False got
+                    ' theirs.
                     If SurveyQ(CurrentQuestion).AnswerValue(1) = "" Then 'Initialize answer value
                         SurveyQ(CurrentQuestion).AnswerValue(1) = "T"
                         SurveyQ(CurrentQuestion).AnswerValue(2) = "F"
                         SurveyQ(CurrentQuestion).AnswerValue(3) = "NS"
                     End If
+                    If SurveyQ(CurrentQuestion).AnswerValue(3) = "" Then SurveyQ(CurrentQuestion).AnswerValue(3) = "NS"
                 Else
                     intAnswers(CurrentQuestion) = 2
                     cbxNextQNotSure.Visible = False

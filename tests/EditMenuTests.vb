@@ -61,4 +61,50 @@ Public Class EditMenuTests
         Assert.Equal(1, CurrentQuestion)
         Done(f)
     End Sub
+
+    <Fact>
+    Public Sub InsertAndDeleteMoveTheTargets()
+        Dim f As frmMainClass = NewSurvey(4)
+        f.cbxQType.SelectedIndex = QType.Label
+        f.cbxNextQLabel.SelectedIndex = 3
+        f.btnNext.PerformClick()
+        f.mnuEditInsert.PerformClick()
+        Assert.Equal({"Q001", "Q005", "Q002", "Q003", "Q004"}, QIDs())
+        Assert.Equal({"Q005", "Q004"}, {f.txtQID.Text, LeadsTo(1)})
+        AnswerDialogs("No")
+        f.mnuEditDelete.PerformClick()
+        Assert.Equal(5, intQuestions)
+        AnswerDialogs("Yes")
+        f.mnuEditDelete.PerformClick()
+        Assert.Equal({"Q001", "Q002", "Q003", "Q004"}, QIDs())
+        Assert.Equal({"Q002", "Q004"}, {f.txtQID.Text, LeadsTo(1)})
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub LogicIsKeptOnOKAndDroppedOnCancel()
+        Dim f As frmMainClass = NewSurvey(3)
+        f.cbxQType.SelectedIndex = QType.TrueFalse
+        f.btnLogic.PerformClick()
+        Assert.True(f.gpbLogic.Visible)
+        Assert.Equal("Q001", f.txtQ1Logic.Text)
+        f.cbxQ2Logic.SelectedIndex = 1
+        f.cbxCompare.Text = "NOT="
+        f.txtLogicConst.Text = "2"
+        f.txtErrorMsg.Text = "Check it"
+        f.btnLogicOK.PerformClick()
+        Assert.False(f.gpbLogic.Visible)
+        Assert.Equal({"1", "NOT=", "2", "Check it"}, {CStr(SurveyQ(1).LogicQ), SurveyQ(1).LogicCompare, SurveyQ(1).LogicConst, SurveyQ(1).LogicPrompt})
+
+        f.btnNext.PerformClick()
+        f.cbxQType.SelectedIndex = QType.List
+        f.mnuEditAddLogic.PerformClick()
+        Assert.True(f.gpbLogic.Visible)
+        f.cbxQ2Logic.SelectedIndex = 0
+        f.txtLogicConst.Text = "9"
+        f.btnLogicCancel.PerformClick()
+        Assert.Equal({"-1", "0"}, {CStr(SurveyQ(2).LogicQ), SurveyQ(2).LogicConst})
+        Assert.True(f.btnNext.Enabled)
+        Done(f)
+    End Sub
 End Class

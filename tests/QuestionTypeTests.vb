@@ -65,4 +65,112 @@ Public Class QuestionTypeTests
         Assert.True(AnswerBox(f, 3).Focused)
         Done(f)
     End Sub
+
+    <Fact>
+    Public Sub SectionHeaderAndLabelHoldOneAnswer()
+        Dim f As frmMainClass = NewSurvey(3)
+        For Each type As QType In {QType.SectionHeader, QType.Label}
+            f.cbxQType.SelectedIndex = type
+            f.txtLabel.Text = "Text of " & type.ToString()
+            f.cbxNextQLabel.SelectedIndex = 2
+            Assert.True(f.gpbLabel.Visible)
+            Assert.Equal({"Section Header", "Label"}(type), f.gpbLabel.Text)
+            Assert.Equal(type, SurveyQ(1).QType)
+            Assert.Equal(1, SurveyQ(1).index)
+            Assert.Equal("Text of " & type.ToString(), SurveyQ(1)(1))
+            Assert.Equal(2, SurveyQ(1).AnswerNext(1))
+        Next
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub MultipleChoiceHasATabAnAnswer()
+        Dim f As frmMainClass = NewSurvey(3)
+        For Each type As QType In {QType.MultipleChoiceChooseOne, QType.MultipleChoiceChooseMultiple}
+            f.cbxQType.SelectedIndex = type
+            f.txtAnswers.Text = If(type = QType.MultipleChoiceChooseOne, "3", "2")
+            Assert.Equal(type, SurveyQ(1).QType)
+            Assert.Equal(CInt(f.txtAnswers.Text), f.TabMultipleChoice.TabCount)
+            Assert.Equal({"A", "B", "C"}.Take(f.TabMultipleChoice.TabCount), Enumerable.Range(1, SurveyQ(1).index).Select(Function(i) SurveyQ(1).AnswerValue(i)))
+            AnswerBox(f, 2).Text = "Second " & type.ToString()
+            Assert.Equal("Second " & type.ToString(), SurveyQ(1)(2))
+        Next
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub ContinueMatrixTakesTheHeadersAnswers()
+        Dim f As frmMainClass = NewSurvey(3)
+        f.cbxQType.SelectedIndex = QType.MatrixColumnHeader
+        f.txtAnswers.Text = "4"
+        Assert.Equal("Matrix Header", f.gpbMultipleChoice.Text)
+        Assert.Equal(4, f.TabMultipleChoice.TabCount)
+        f.btnNext.PerformClick()
+        f.cbxQType.SelectedIndex = QType.MultipleChoiceChooseOne
+        Assert.True(f.cbxContinue.Visible And f.cbxContinue.Enabled)
+        f.cbxContinue.Checked = True
+        Assert.Equal("4", f.txtAnswers.Text)
+        Assert.False(f.txtAnswers.Enabled)
+        Assert.Equal(4, SurveyQ(2).index)
+        Assert.True(SurveyQ(2).CheckBox)
+        Assert.False(AnswerBox(f, 4).Enabled)
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub TrueFalseWithAndWithoutNotSure()
+        Dim f As frmMainClass = NewSurvey(3)
+        f.cbxQType.SelectedIndex = QType.TrueFalse
+        Assert.Equal({"TRUE", "FALSE"}, {SurveyQ(1)(1), SurveyQ(1)(2)})
+        Assert.Equal({"T", "F"}, {SurveyQ(1).AnswerValue(1), SurveyQ(1).AnswerValue(2)})
+        Assert.Equal(2, SurveyQ(1).index)
+        Assert.False(f.txtValueNotSure.Visible)
+        Assert.Equal("Include 'Not Sure'", f.cbxContinue.Text)
+        f.cbxContinue.Checked = True
+        Assert.Equal(3, SurveyQ(1).index)
+        Assert.Equal({"TRUE", "FALSE", "NOT SURE"}, {SurveyQ(1)(1), SurveyQ(1)(2), SurveyQ(1)(3)})
+        Assert.Equal({"T", "F", "NS"}, {SurveyQ(1).AnswerValue(1), SurveyQ(1).AnswerValue(2), SurveyQ(1).AnswerValue(3)})
+        Assert.True(f.txtValueNotSure.Visible)
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub ListAnswersAreAddedUpdatedDeletedAndMoved()
+        Dim f As frmMainClass = ListOfThree()
+        Assert.Equal(3, SurveyQ(1).index)
+        f.cbxList.SelectedIndex = 1
+        f.cbxList.Text = "Bee"
+        f.btnUpdate.PerformClick()
+        Assert.Equal("Bee", SurveyQ(1)(2))
+        f.cbxList.SelectedIndex = 1
+        f.cbxNextQList.SelectedIndex = 2
+        f.txtValueList.Text = ""
+        Assert.Equal("N/A", SurveyQ(1).AnswerValue(2))
+        f.txtValueList.Text = "b"
+        Assert.Equal({2, "b"}, {SurveyQ(1).AnswerNext(2), SurveyQ(1).AnswerValue(2)})
+        f.btnMoveUp.PerformClick()
+        Assert.Equal({"Bee", "A", "C"}, f.cbxList.Items.Cast(Of String)())
+        Assert.Equal({"Bee", "b", "A"}, {SurveyQ(1)(1), SurveyQ(1).AnswerValue(1), SurveyQ(1)(2)})
+        Assert.Equal(2, SurveyQ(1).AnswerNext(1))
+        f.cbxList.SelectedIndex = 1
+        f.btnDelete.PerformClick()
+        Assert.Equal({"Bee", "C"}, f.cbxList.Items.Cast(Of String)())
+        Assert.Equal({"Bee", "C"}, {SurveyQ(1)(1), SurveyQ(1)(2)})
+        Assert.Equal(2, SurveyQ(1).index)
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub FillInPromptIsCutToItsLength()
+        Dim f As frmMainClass = NewSurvey(3)
+        f.cbxQType.SelectedIndex = QType.FillIn
+        f.txtPrompt.Text = "abcdefghijklmn"
+        f.txtLengthFillIn.Focus()
+        f.txtLengthFillIn.Text = "10"
+        f.txtPrompt.Focus()
+        Pump()
+        Assert.Equal("abcdefghij", f.txtPrompt.Text)
+        Assert.Equal({"abcdefghij", "10"}, {SurveyQ(1)(1), SurveyQ(1).AnswerValue(0)})
+        Done(f)
+    End Sub
 End Class

@@ -9,6 +9,10 @@ Module Ui
     ''' The text of each message box answered since the last call of AnswerDialogs.
     ''' </summary>
     Public Messages As New List(Of String)
+    ''' <summary>
+    ''' Each modal dialog answered since the last call of AnswerDialogs.
+    ''' </summary>
+    Public Dialogs As New List(Of Form)
     Private pending As New Queue(Of String)
     Private WithEvents answerTimer As Timer
 
@@ -62,6 +66,7 @@ Module Ui
     Public Sub AnswerDialogs(ByVal ParamArray answers() As String)
         pending = New Queue(Of String)(answers)
         Messages.Clear()
+        Dialogs.Clear()
         If answerTimer Is Nothing Then answerTimer = New Timer With {.Interval = 100}
         answerTimer.Start()
     End Sub
@@ -69,6 +74,7 @@ Module Ui
     Private Sub answerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles answerTimer.Tick
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible Then
+                Dialogs.Add(f)
                 Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 If text IsNot Nothing Then Messages.Add(CStr(text.GetValue(f)))
                 ' A dialog that the test did not expect is closed, so the test fails instead of waiting.
@@ -77,6 +83,10 @@ Module Ui
                     Exit For
                 End If
                 Dim reply As String = pending.Dequeue()
+                ' "Key" presses a key on the dialog, "Click" clicks its first control.
+                If reply = "Key" Then Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Space))
+                If reply = "Click" Then Raise(f.Controls(0), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+                If reply = "Key" Or reply = "Click" Then Exit For
                 Dim fileName As ComboBox = Find(Of ComboBox)(f, Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
                 If fileName IsNot Nothing Then
                     fileName.Text = reply
@@ -117,6 +127,13 @@ Module Ui
         Next
         Return s
     End Function
+
+    ''' <summary>
+    ''' Raises a control's event through its protected On... method, as input would.
+    ''' </summary>
+    Public Sub Raise(ByVal control As Control, ByVal method As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
+    End Sub
 
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal test As Func(Of T, Boolean)) As T
         For Each c As Control In parent.Controls
