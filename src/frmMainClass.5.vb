@@ -353,8 +353,9 @@ Partial Public Class frmMainClass
         answer = PrintDialog1.ShowDialog()
         If answer = DialogResult.OK Then
             Try
-                ' Set to 1 before every print run.
+                ' Both restart before every print run: the first question, and the page count.
                 printQuestion = 1
+                pageNum = 0
                 thePrintDocument.Print()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)

@@ -421,11 +421,11 @@ Partial Public Class frmMainClass
             SurveyQ(intQuestions).AnswerNext(p) = 0
         Next
 
-        ' CurrentQuestion is stepped and the form refreshed for each question while writing, then
-        ' restored from q at the end.
+        ' CurrentQuestion is stepped and this form refreshed for each question while writing, so
+        ' its Paint measures the question; CurrentQuestion is restored from q at the end.
         For qnum = 1 To intQuestions
             CurrentQuestion = qnum
-            ActiveForm.Refresh()
+            Me.Refresh()
             streamOut.Write(SurveyQ(qnum).QID)
             streamOut.Write(SurveyQ(qnum).a)
             streamOut.Write(SurveyQ(qnum).SoundName)
