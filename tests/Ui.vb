@@ -39,12 +39,19 @@ Module Ui
         Dim f As frmMainClass = NewMainForm()
         f.mnuFileNew.PerformClick()
         f.txtSurveyTitle.Text = "Survey"
-        f.txtQuestions.Focus()
-        f.txtQuestions.Text = CStr(n)
-        f.txtSurveyTitle.Focus()
-        Pump()
+        TypeQuestionCount(f, CStr(n))
         Return f
     End Function
+
+    ''' <summary>
+    ''' Types the text into "How many Questions?" and leaves the box.
+    ''' </summary>
+    Public Sub TypeQuestionCount(ByVal f As frmMainClass, ByVal text As String)
+        f.txtQuestions.Focus()
+        f.txtQuestions.Text = text
+        f.txtSurveyTitle.Focus()
+        Pump()
+    End Sub
 
     Public Sub Done(ByVal f As Form)
         dirty = False
