@@ -13,8 +13,12 @@ if ! dpkg -s $need >/dev/null 2>&1; then
 fi
 
 # The printer's stand-in: CUPS with the default printer PDF, which writes each print to ~/PDF.
-pgrep -x cupsd >/dev/null || $sudo cupsd
-for i in $(seq 50); do lpstat -r >/dev/null 2>&1 && break; sleep 0.2; done
+# A cupsd that is still ending (or a stale socket) is waited out and the scheduler started again.
+for i in $(seq 100); do
+  lpstat -r 2>/dev/null | grep -q 'is running' && break
+  pgrep -x cupsd >/dev/null || $sudo cupsd || true
+  sleep 0.2
+done
 lpstat -p PDF >/dev/null 2>&1 || $sudo lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
 $sudo lpadmin -d PDF
 
@@ -23,6 +27,7 @@ export FONTCONFIG_FILE="$PWD/stubs/fonts.conf" MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
   n=77; while [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
   export DISPLAY=:$n
+  rm -f /tmp/.X11-unix/X$n
   Xvfb "$DISPLAY" -screen 0 1024x768x24 >/dev/null 2>&1 & xvfb=$!
   trap 'kill $xvfb 2>/dev/null' EXIT
   for i in $(seq 50); do [ -e /tmp/.X11-unix/X$n ] && break; sleep 0.2; done
