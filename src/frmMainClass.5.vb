@@ -230,28 +230,14 @@ Partial Public Class frmMainClass
         End If
     End Sub
 	Private Sub btnMoveDn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMoveDn.Click
-		Dim i, j As Integer
-		Dim l, k As String
+		Dim i As Integer
 
         i = cbxList.SelectedIndex
         If i > -1 And i < cbxList.Items.Count - 1 Then
-            l = cbxList.Items.Item(i + 1) 'the item to be moved up
-            ' The mirror of Move Up: list item i + 1 is answer slot i + 2. Example: selecting the
-            ' first item (i = 0) swaps slots 1 and 2.
-            j = SurveyQ(CurrentQuestion).AnswerNext(i + 2)      'its linking question
-            k = SurveyQ(CurrentQuestion).AnswerValue(i + 2)      'its value
-            cbxList.Items.Item(i + 1) = cbxList.Items.Item(i) 'move the selected item down
-            cbxList.Items.Item(i) = l                         'replace it above
-            SurveyQ(CurrentQuestion)(i + 2) = SurveyQ(CurrentQuestion)(i + 1)                          'the answer item above
-            SurveyQ(CurrentQuestion).AnswerNext(i + 2) = SurveyQ(CurrentQuestion).AnswerNext(i + 1)                          'the answer item above
-            SurveyQ(CurrentQuestion).AnswerValue(i + 2) = SurveyQ(CurrentQuestion).AnswerValue(i + 1)                          'the answer item above
-            SurveyQ(CurrentQuestion)(i + 1) = l                                         'replace it above
-            SurveyQ(CurrentQuestion).AnswerNext(i + 1) = j
-            SurveyQ(CurrentQuestion).AnswerValue(i + 1) = k
+            ' Moving an item down is moving the item below it up.
+            cbxList.SelectedIndex = i + 1
+            btnMoveUp_Click(sender, e)
             cbxList.SelectedIndex = i + 1                                     'keep it selected
-            cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(i + 2)
-            txtValueList.Text = SurveyQ(CurrentQuestion).AnswerValue(i + 2)
-            cbxList.Focus()
         End If
     End Sub
 	Private Sub btnGo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGo.Click
