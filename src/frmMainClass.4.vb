@@ -70,6 +70,8 @@ Partial Public Class frmMainClass
         If ChkDirty(sender, e) = False Then
             Exit Sub
         End If
+        ' A new survey starts from the empty state that Close leaves.
+        mnuFileClose_Click(sender, e)
         cbxQID.Enabled = True
         mnuFileClose.Enabled = True
         mnuFileSave.Enabled = True
@@ -95,7 +97,6 @@ Partial Public Class frmMainClass
 
         If result = DialogResult.OK Then
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            currentNumber = 1
 
             gpbSurvey.Enabled = True
             bolFileOpen = True
@@ -162,14 +163,6 @@ Partial Public Class frmMainClass
                 End If
                 SurveyQ(aNumber).Checkbox = r.ReadBoolean 'Checkbox Click Event
                 SurveyQ(aNumber).AdminPage = r.ReadBoolean  'Is follow up page to admin question
-                ' Admin pages, section headers, labels and matrix headers get QNumber 0. All other
-                ' questions are numbered 1, 2, 3... in file order.
-                If SurveyQ(aNumber).AdminPage = True Or SurveyQ(aNumber).QType = QType.SectionHeader Or SurveyQ(aNumber).QType = QType.Label Or SurveyQ(aNumber).QType = QType.MatrixColumnHeader Then
-                    SurveyQ(aNumber).QNumber = 0
-                Else
-                    SurveyQ(aNumber).QNumber = currentNumber
-                    currentNumber = currentNumber + 1
-                End If
 
                 SurveyQ(aNumber).PageBrk = r.ReadBoolean  'Admin Checkbox Click Event
                 SurveyQ(aNumber).Height = r.ReadInt32
@@ -212,6 +205,7 @@ Partial Public Class frmMainClass
             End While
             r.Close()
             fs.Close()
+            NumberQuestions()
             ' Every answer of the last question gets AnswerNext 0, whatever the file held.
             For aList = 0 To SurveyQ(intQuestions).index
                 SurveyQ(intQuestions).AnswerNext(aList) = 0
@@ -331,6 +325,8 @@ Partial Public Class frmMainClass
         intQuestions = 0
         CurrentQuestion = 0
         bolFileOpen = False
+        ' With no file name, the next Save asks for one.
+        m_binaryFile = ""
         txtSurveyTitle.Text = ""
         txtQuestions.Text = ""
         mnuFileClose.Enabled = False
@@ -393,7 +389,9 @@ Partial Public Class frmMainClass
             ' The count drops before MoveDownOne runs.
             intQuestions = intQuestions - 1
             MoveDownOne(CurrentQuestion)
-            ' Return to the deleted position, whatever MoveDownOne left in CurrentQuestion.
+            ' Return to the deleted position, or to the new last question when the last one was
+            ' deleted.
+            If aNumber > intQuestions Then aNumber = intQuestions
             CurrentQuestion = aNumber
             gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
             txtQID.Text = SurveyQ(CurrentQuestion).QID

@@ -342,6 +342,7 @@ Partial Public Class frmMainClass
                 ' Both restart before every print run: the first question, and the page count.
                 printQuestion = 1
                 pageNum = 0
+                NumberQuestions()
                 thePrintDocument.Print()
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
@@ -371,15 +372,15 @@ Partial Public Class frmMainClass
     End Sub
 
     Private Sub mnuEditPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditPaste.Click
-        Dim i As Integer
+        Dim i, l As Integer
         ' Paste opens a slot as Insert Question does; at the demo limit nothing is pasted.
         If AddNewQuestion(CurrentQuestion) = 0 Then Exit Sub
         MoveUpOne(CurrentQuestion)
         SurveyQ(CurrentQuestion).SetEqualTo(ClipboardQuestion)
         ' Example: with intQuestions = 12 the pasted question gets QID "Q012".
         SurveyQ(CurrentQuestion).QID = "Q" & Format(intQuestions, "000")
-        ' Any answer that jumped to the copied or cut question now jumps to its pasted position.
-        ' The loop runs from slot 0 up to and including index.
+        ' The pasted question's answers that led on from its source (target intCutSrc) lead on
+        ' from its pasted position. The loop runs from slot 0 up to and including index.
         For i = 0 To SurveyQ(CurrentQuestion).index
             If SurveyQ(CurrentQuestion).AnswerNext(i) = intCutSrc Then
                 SurveyQ(CurrentQuestion).AnswerNext(i) = CurrentQuestion
@@ -391,6 +392,12 @@ Partial Public Class frmMainClass
         If bolCutCopy = True Then
             If intCutSrc >= CurrentQuestion Then intCutSrc = intCutSrc + 1
             SurveyQ(CurrentQuestion).QID = SurveyQ(intCutSrc).QID
+            ' Any other answer that jumped to the cut question now jumps to its pasted position.
+            For l = 1 To intQuestions
+                For i = 0 To SurveyQ(l).index
+                    If l <> CurrentQuestion And SurveyQ(l).AnswerNext(i) = intCutSrc - 1 Then SurveyQ(l).AnswerNext(i) = CurrentQuestion - 1
+                Next
+            Next
             intQuestions = intQuestions - 1
             MoveDownOne(intCutSrc)
             bolCutCopy = False

@@ -125,10 +125,9 @@ Partial Public Class frmMainClass
                     cbxContinue.Text = "Continue Matrix"
                 End If
                 lblSize.Text = txtQuestionText.Text
+                ' Logic set earlier for this question is kept when its view is rebuilt, as for
+                ' True/False and List.
                 btnLogic.Enabled = True
-                ' This runs on every refresh, so any logic set earlier for this question is reset
-                ' whenever its view is rebuilt. True/False and List leave LogicQ as it is.
-                SurveyQ(CurrentQuestion).LogicQ = -1 'No Logic Yet
             Case 3 'Multiple Choice Choose All that Apply
                 'Display Continue Matrix Checkbox
                 cbxContinue.Visible = True
@@ -191,7 +190,6 @@ Partial Public Class frmMainClass
                 End If
                 lblSize.Text = txtQuestionText.Text
                 btnLogic.Enabled = True
-                SurveyQ(CurrentQuestion).LogicQ = -1 'No Logic Yet
             ' A matrix header sets the answer count that the following Continue Matrix questions
             ' share.
             Case 4 'Matrix Column Header
@@ -311,6 +309,7 @@ Partial Public Class frmMainClass
 
                 cbxContinue.Text = "Include 'Not Sure'"
                 cbxContinue.Visible = True
+                cbxContinue.Enabled = True
                 txtAnswers.Enabled = False
                 lblSize.Text = txtQuestionText.Text
                 btnLogic.Enabled = True

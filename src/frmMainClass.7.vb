@@ -294,9 +294,9 @@ Partial Public Class frmMainClass
     Private Function AddNewQuestion(ByVal CurrentQuestion As Integer) As Integer
         Dim j As Integer
 
-        ' The limit reads the count in txtQuestions, not intQuestions. On refusal nothing is added
-        ' and the function returns 0.
-        If Val(txtQuestions.Text) > 25 Then
+        ' The limit reads the count in txtQuestions, not intQuestions: a survey that holds 25
+        ' already is refused. On refusal nothing is added and the function returns 0.
+        If Val(txtQuestions.Text) >= 25 Then
             MsgBox("This Demo Version is limited to Surveys of no more than 25 Questions!", 0, _
                 "Demo Version Limited")
             Exit Function
@@ -345,7 +345,8 @@ Partial Public Class frmMainClass
     End Sub
 
     ''' <summary>
-    ''' Shifts questions after j down over slot j, then lowers jump targets above j. Reads
+    ''' Shifts questions after j down over slot j, then lowers the jump targets of the questions
+    ''' after j, and pulls targets past the new last question back to it. Reads
     ''' SurveyQ(intQuestions + 1), so the array must reach one past intQuestions when this runs.
     ''' </summary>
     Private Sub MoveDownOne(ByVal j As Integer)
@@ -357,10 +358,11 @@ Partial Public Class frmMainClass
         For l = 0 To intQuestions
             'check answer points
             For i = 0 To SurveyQ(l).index
-                ' Example: removing j = 4 turns a target of 6 into 5, while a target of exactly 4
-                ' is kept.
-                If SurveyQ(l).AnswerNext(i) > j Then SurveyQ(l).AnswerNext(i) -= 1
-                If i = intQuestions Then SurveyQ(l).AnswerNext(i) = 1
+                ' A target k leads to question k + 1. Example: removing j = 4 turns a target of 4
+                ' (question 5) into 3, while a target of 3, the removed question, is kept and now
+                ' leads to the question after it.
+                If SurveyQ(l).AnswerNext(i) >= j Then SurveyQ(l).AnswerNext(i) -= 1
+                If SurveyQ(l).AnswerNext(i) >= intQuestions Then SurveyQ(l).AnswerNext(i) = intQuestions - 1
             Next
         Next
 
@@ -397,6 +399,24 @@ Partial Public Class frmMainClass
             cbxGoTo.Items.Add(SurveyQ(i).QID)
         Next
 
+    End Sub
+
+    ''' <summary>
+    ''' Numbers the questions as they are printed; File > Open and File > Print use it.
+    ''' </summary>
+    Private Sub NumberQuestions()
+        Dim aNumber As Integer
+        currentNumber = 1
+        For aNumber = 1 To intQuestions
+            ' Admin pages, section headers, labels and matrix headers get QNumber 0. All other
+            ' questions are numbered 1, 2, 3... in survey order.
+            If SurveyQ(aNumber).AdminPage = True Or SurveyQ(aNumber).QType = QType.SectionHeader Or SurveyQ(aNumber).QType = QType.Label Or SurveyQ(aNumber).QType = QType.MatrixColumnHeader Then
+                SurveyQ(aNumber).QNumber = 0
+            Else
+                SurveyQ(aNumber).QNumber = currentNumber
+                currentNumber = currentNumber + 1
+            End If
+        Next
     End Sub
 
     Private Sub SaveSurvey()

@@ -18,10 +18,11 @@ Public Class frmSplashClass
 	End Sub
 	
 	''' <summary>
-	''' Hides rather than closes, so the form is not disposed here.
+	''' Help > About ends its dialog through DialogResult, which gives the main window back. The
+	''' start-up splash hides rather than closes, so the form is not disposed here.
 	''' </summary>
 	Private Sub ExitSplash()
-        Me.Hide()
+        If Me.Modal Then Me.DialogResult = DialogResult.OK Else Me.Hide()
 	End Sub
 	
 	''' <summary>

@@ -33,7 +33,7 @@ Public Class EditMenuTests
     Public Sub CutAndPasteMovesTheQuestion()
         Dim f As frmMainClass = NewSurvey(5)
         f.cbxQType.SelectedIndex = QType.Label
-        f.cbxNextQLabel.SelectedIndex = 2
+        f.cbxNextQLabel.SelectedIndex = 3
         f.btnNext.PerformClick()
         f.btnNext.PerformClick()
         f.btnNext.PerformClick()
@@ -44,21 +44,57 @@ Public Class EditMenuTests
         f.mnuEditPaste.PerformClick()
         Assert.Equal({"Q001", "Q004", "Q002", "Q003", "Q005"}, QIDs())
         Assert.Equal("Fourth", SurveyQ(2).a)
-        Assert.Equal({"Q003", "Q002", "Q003", "Q001"}, {LeadsTo(1), LeadsTo(2), LeadsTo(3), LeadsTo(5)})
+        ' The jump to the cut question follows it.
+        Assert.Equal({"Q004", "Q002", "Q003", "Q001"}, {LeadsTo(1), LeadsTo(2), LeadsTo(3), LeadsTo(5)})
         Done(f)
     End Sub
 
     <Fact>
-    Public Sub InsertPastTheDemoLimitIsRefused()
+    Public Sub InsertAndPastePastTheDemoLimitAreRefused()
         Dim f As frmMainClass = NewSurvey(25)
-        f.mnuEditInsert.PerformClick()
-        Assert.Equal(26, intQuestions)
         Dim before As String = Describe()
-        AnswerDialogs("OK")
+        f.mnuEditCopy.PerformClick()
+        AnswerDialogs("OK", "OK")
         f.mnuEditInsert.PerformClick()
-        Assert.Equal({"This Demo Version is limited to Surveys of no more than 25 Questions!"}, Messages)
+        f.mnuEditPaste.PerformClick()
+        Assert.Equal({"This Demo Version is limited to Surveys of no more than 25 Questions!", "This Demo Version is limited to Surveys of no more than 25 Questions!"}, Messages)
         Assert.Equal(before, Describe())
         Assert.Equal(1, CurrentQuestion)
+        Done(f)
+    End Sub
+
+    ''' <summary>
+    ''' Question 1 of 5 with four answers that lead to Q002, Q003, Q005 and Q004; then Q002 is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub DeleteKeepsEachJumpOnItsQuestion()
+        Dim f As frmMainClass = NewSurvey(5)
+        f.cbxQType.SelectedIndex = QType.MultipleChoiceChooseOne
+        f.txtAnswers.Text = "4"
+        Dim targets() As Integer = {1, 2, 4, 3}
+        For j As Integer = 1 To 4
+            Find(Of Factory._CbxNextQ)(f.TabMultipleChoice.TabPages(j - 1), Function(c) True).SelectedIndex = targets(j - 1)
+        Next
+        f.btnNext.PerformClick()
+        AnswerDialogs("Yes")
+        f.mnuEditDelete.PerformClick()
+        ' The jump to the deleted question leads to the one after it; the others keep their question.
+        Assert.Equal({"Q003", "Q003", "Q005", "Q004"}, Enumerable.Range(1, 4).Select(Function(j) SurveyQ(SurveyQ(1).AnswerNext(j) + 1).QID))
+        Done(f)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTheLastQuestionShowsTheNewLastOne()
+        Dim f As frmMainClass = NewSurvey(3)
+        f.cbxGoTo.SelectedIndex = 2
+        f.btnGo.PerformClick()
+        AnswerDialogs("Yes")
+        f.mnuEditDelete.PerformClick()
+        Assert.Equal({"Q002", "Q002"}, {f.txtQID.Text, SurveyQ(CurrentQuestion).QID})
+        f.btnPrev.PerformClick()
+        Assert.Equal("Q001", f.txtQID.Text)
+        ' Question 2 led on to the deleted question; it now leads to itself, the last question.
+        Assert.Equal("Q002", LeadsTo(2))
         Done(f)
     End Sub
 
@@ -84,7 +120,7 @@ Public Class EditMenuTests
     <Fact>
     Public Sub LogicIsKeptOnOKAndDroppedOnCancel()
         Dim f As frmMainClass = NewSurvey(3)
-        f.cbxQType.SelectedIndex = QType.TrueFalse
+        f.cbxQType.SelectedIndex = QType.MultipleChoiceChooseOne
         f.btnLogic.PerformClick()
         Assert.True(f.gpbLogic.Visible)
         Assert.Equal("Q001", f.txtQ1Logic.Text)
@@ -95,6 +131,13 @@ Public Class EditMenuTests
         f.btnLogicOK.PerformClick()
         Assert.False(f.gpbLogic.Visible)
         Assert.Equal({"1", "NOT=", "2", "Check it"}, {CStr(SurveyQ(1).LogicQ), SurveyQ(1).LogicCompare, SurveyQ(1).LogicConst, SurveyQ(1).LogicPrompt})
+        ' Showing the multiple-choice question again keeps its logic.
+        f.btnNext.PerformClick()
+        f.btnPrev.PerformClick()
+        f.btnLogic.PerformClick()
+        Assert.Equal("Q002", f.cbxQ2Logic.Text)
+        f.btnLogicCancel.PerformClick()
+        Assert.Equal(1, SurveyQ(1).LogicQ)
 
         f.btnNext.PerformClick()
         f.cbxQType.SelectedIndex = QType.List

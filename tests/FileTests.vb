@@ -60,6 +60,22 @@ Public Class FileTests
                 Assert.Equal({"V.1.7", "Survey¦False", "2"}, {r.ReadString(), r.ReadString(), CStr(r.ReadInt32())})
             End Using
         Next
+        ' File > New drops the survey and its file name, so the next Save asks for one.
+        f.cbxQType.SelectedIndex = QType.Label
+        AnswerDialogs("No")
+        f.mnuFileNew.PerformClick()
+        Assert.Equal({"Save Work?"}, Messages)
+        Assert.Equal({"", ""}, {f.txtSurveyTitle.Text, f.txtQuestions.Text})
+        Assert.False(f.gpbQuestion.Visible)
+        Assert.Equal(0, intQuestions)
+        Dim saved() As Byte = File.ReadAllBytes(second)
+        f.txtSurveyTitle.Text = "New"
+        TypeQuestionCount(f, "3")
+        Dim third As String = NewFileName(".svy")
+        AnswerDialogs(third)
+        f.mnuFileSave.PerformClick()
+        Assert.Equal(third, m_binaryFile)
+        Assert.Equal(saved, File.ReadAllBytes(second))
         Done(f)
     End Sub
 
@@ -129,6 +145,7 @@ Public Class FileTests
             Assert.Equal(Enumerable.Range(1, pages.Count), pages)
             Assert.Equal(lastQuestions.OrderBy(Function(q) q).Distinct(), lastQuestions)
             Assert.Equal(25, lastQuestions.Last())
+            Assert.Equal(Enumerable.Range(1, 25), Enumerable.Range(1, 25).Select(Function(q) SurveyQ(q).QNumber))
         Next
         Done(f)
     End Sub
@@ -143,6 +160,9 @@ Public Class FileTests
             Assert.IsType(Of frmSplashClass)(Dialogs.Single())
             Assert.False(Dialogs(0).Visible)
             Assert.True(Now < started.AddSeconds(5))
+            ' The main window takes clicks again: the window system has it enabled.
+            Dim xplatUI As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+            Assert.True(xplatUI.GetMethod("IsEnabled", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {f.Handle}))
         Next
         Done(f)
     End Sub

@@ -28,15 +28,15 @@ Public Class ProgramTests
         f.cbxQType.SelectedIndex = QType.MultipleChoiceChooseOne
         f.txtAnswers.Text = "3"
         AnswerBox(f, 2).Text = "Blue"
-        f.btnNext.PerformClick()
-        f.cbxQType.SelectedIndex = QType.TrueFalse
-        f.cbxNextQFalse.SelectedIndex = 3
         f.btnLogic.PerformClick()
         f.cbxQ2Logic.SelectedIndex = 2
         f.cbxCompare.Text = ">"
         f.txtLogicConst.Text = "5"
         f.txtErrorMsg.Text = "Too many"
         f.btnLogicOK.PerformClick()
+        f.btnNext.PerformClick()
+        f.cbxQType.SelectedIndex = QType.TrueFalse
+        f.cbxNextQFalse.SelectedIndex = 3
         f.btnNext.PerformClick()
         f.cbxQType.SelectedIndex = QType.List
         f.cbxList.Text = "Red"

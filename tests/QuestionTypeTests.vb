@@ -120,16 +120,20 @@ Public Class QuestionTypeTests
     <Fact>
     Public Sub TrueFalseWithAndWithoutNotSure()
         Dim f As frmMainClass = NewSurvey(3)
+        ' A multiple-choice question before it greys its box out for Continue Matrix.
+        f.cbxQType.SelectedIndex = QType.MultipleChoiceChooseOne
+        f.btnNext.PerformClick()
         f.cbxQType.SelectedIndex = QType.TrueFalse
-        Assert.Equal({"TRUE", "FALSE"}, {SurveyQ(1)(1), SurveyQ(1)(2)})
-        Assert.Equal({"T", "F"}, {SurveyQ(1).AnswerValue(1), SurveyQ(1).AnswerValue(2)})
-        Assert.Equal(2, SurveyQ(1).index)
+        Assert.Equal({"TRUE", "FALSE"}, {SurveyQ(2)(1), SurveyQ(2)(2)})
+        Assert.Equal({"T", "F"}, {SurveyQ(2).AnswerValue(1), SurveyQ(2).AnswerValue(2)})
+        Assert.Equal(2, SurveyQ(2).index)
         Assert.False(f.txtValueNotSure.Visible)
         Assert.Equal("Include 'Not Sure'", f.cbxContinue.Text)
-        f.cbxContinue.Checked = True
-        Assert.Equal(3, SurveyQ(1).index)
-        Assert.Equal({"TRUE", "FALSE", "NOT SURE"}, {SurveyQ(1)(1), SurveyQ(1)(2), SurveyQ(1)(3)})
-        Assert.Equal({"T", "F", "NS"}, {SurveyQ(1).AnswerValue(1), SurveyQ(1).AnswerValue(2), SurveyQ(1).AnswerValue(3)})
+        Assert.True(f.cbxContinue.Visible And f.cbxContinue.Enabled)
+        Raise(f.cbxContinue, "OnClick", EventArgs.Empty)
+        Assert.Equal(3, SurveyQ(2).index)
+        Assert.Equal({"TRUE", "FALSE", "NOT SURE"}, {SurveyQ(2)(1), SurveyQ(2)(2), SurveyQ(2)(3)})
+        Assert.Equal({"T", "F", "NS"}, {SurveyQ(2).AnswerValue(1), SurveyQ(2).AnswerValue(2), SurveyQ(2).AnswerValue(3)})
         Assert.True(f.txtValueNotSure.Visible)
         Done(f)
     End Sub
