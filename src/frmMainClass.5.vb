@@ -380,10 +380,14 @@ Partial Public Class frmMainClass
         ' Example: with intQuestions = 12 the pasted question gets QID "Q012".
         SurveyQ(CurrentQuestion).QID = "Q" & Format(intQuestions, "000")
         ' The pasted question's answers that led on from its source (target intCutSrc) lead on
-        ' from its pasted position. The loop runs from slot 0 up to and including index.
+        ' from its pasted position; its other targets at or past it are raised as MoveUpOne raised
+        ' the others', so they lead to the questions they named. The loop runs from slot 0 up to
+        ' and including index.
         For i = 0 To SurveyQ(CurrentQuestion).index
             If SurveyQ(CurrentQuestion).AnswerNext(i) = intCutSrc Then
                 SurveyQ(CurrentQuestion).AnswerNext(i) = CurrentQuestion
+            ElseIf SurveyQ(CurrentQuestion).AnswerNext(i) >= CurrentQuestion Then
+                SurveyQ(CurrentQuestion).AnswerNext(i) += 1
             End If
         Next
         ' A cut keeps the source's QID and then takes the source out as Delete Question does; a

@@ -546,15 +546,7 @@ Partial Public Class frmMainClass
             End If
 
             intQuestions = Val(txtQuestions.Text)
-            CurrentQuestion = 1
-            gpbQuestion.Text = SurveyQ(1).QID
-            txtQID.Text = gpbQuestion.Text
-            txtQNum.Text = CStr(0)
-            txtQuestionText.Text = SurveyQ(1).a
-            txtQuestionSound.Text = SurveyQ(1).SoundName
             gpbQuestion.Visible = True
-            btnNext.Enabled = True
-            btnPrev.Enabled = True
 
             mnuEditCopy.Visible = True
             mnuEditCut.Visible = True
@@ -570,6 +562,10 @@ Partial Public Class frmMainClass
                     If SurveyQ(j).AnswerNext(q) >= intQuestions Then SurveyQ(j).AnswerNext(q) = intQuestions - 1
                 Next
             Next
+            ' Q001 is shown as Next shows it from the slot 0 placeholder: its type, answers and ticks
+            ' too, so nothing of the survey shown before is left in the panel.
+            CurrentQuestion = 0
+            btnNext_Click(btnNext, EventArgs.Empty)
 
         Else
 

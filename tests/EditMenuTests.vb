@@ -20,12 +20,14 @@ Public Class EditMenuTests
         f.cbxNextQLabel.SelectedIndex = 3
         f.btnNext.PerformClick()
         f.txtQuestionText.Text = "Second"
+        f.cbxNextQLabel.SelectedIndex = 3
         f.mnuEditCopy.PerformClick()
         f.btnNext.PerformClick()
         f.mnuEditPaste.PerformClick()
         Assert.Equal({"Q001", "Q002", "Q005", "Q003", "Q004"}, QIDs())
         Assert.Equal({"Second", "Second"}, {SurveyQ(2).a, SurveyQ(3).a})
-        Assert.Equal({"Q004", "Q004", "Q001"}, {LeadsTo(1), LeadsTo(4), LeadsTo(5)})
+        ' The copy, pasted before the question it jumps to, still leads to it.
+        Assert.Equal({"Q004", "Q004", "Q004", "Q001"}, {LeadsTo(1), LeadsTo(3), LeadsTo(4), LeadsTo(5)})
         Done(f)
     End Sub
 
@@ -38,14 +40,19 @@ Public Class EditMenuTests
         f.btnNext.PerformClick()
         f.btnNext.PerformClick()
         f.txtQuestionText.Text = "Fourth"
+        f.cbxQType.SelectedIndex = QType.MultipleChoiceChooseOne
+        f.txtAnswers.Text = "2"
+        Find(Of Factory._CbxNextQ)(f.TabMultipleChoice.TabPages(1), Function(c) True).SelectedIndex = 2
         f.mnuEditCut.PerformClick()
         f.btnPrev.PerformClick()
         f.btnPrev.PerformClick()
         f.mnuEditPaste.PerformClick()
         Assert.Equal({"Q001", "Q004", "Q002", "Q003", "Q005"}, QIDs())
         Assert.Equal("Fourth", SurveyQ(2).a)
-        ' The jump to the cut question follows it.
+        ' The jump to the cut question follows it; its own answer 1 still leads on, and its answer
+        ' 2, pasted before Q003, still leads to Q003.
         Assert.Equal({"Q004", "Q002", "Q003", "Q001"}, {LeadsTo(1), LeadsTo(2), LeadsTo(3), LeadsTo(5)})
+        Assert.Equal("Q003", SurveyQ(SurveyQ(2).AnswerNext(2) + 1).QID)
         Done(f)
     End Sub
 

@@ -61,7 +61,7 @@ Public Class FileTests
             End Using
         Next
         ' File > New drops the survey and its file name, so the next Save asks for one.
-        f.cbxQType.SelectedIndex = QType.Label
+        f.cbxQType.SelectedIndex = QType.SectionHeader
         AnswerDialogs("No")
         f.mnuFileNew.PerformClick()
         Assert.Equal({"Save Work?"}, Messages)

@@ -18,6 +18,27 @@ Public Class ProgramTests
         Assert.True(f.gpbQuestion.Visible)
         Assert.Equal("Q001", f.gpbQuestion.Text)
         Assert.Equal({"Q001", "Q002", "Q003"}, f.cbxGoTo.Items.Cast(Of String)())
+        ' After a survey whose Q001 was a True/False with every box ticked, the new Q001 shows the
+        ' Label it holds, and a tick given there is the one saved.
+        f.cbxQType.SelectedIndex = QType.TrueFalse
+        For Each box As CheckBox In {f.cbxContinue, f.cbxPageBrk, f.cbxAdmin}
+            Raise(box, "OnClick", EventArgs.Empty)
+        Next
+        AnswerDialogs("No")
+        f.mnuFileNew.PerformClick()
+        f.txtSurveyTitle.Text = "Next"
+        TypeQuestionCount(f, "2")
+        Assert.Equal({"Label", "1"}, {f.cbxQType.Text, f.txtAnswers.Text})
+        Assert.False(f.cbxContinue.Checked Or f.cbxPageBrk.Checked Or f.cbxAdmin.Checked)
+        Assert.True(f.cbxAdmin.Enabled)
+        Raise(f.cbxAdmin, "OnClick", EventArgs.Empty)
+        m_binaryFile = NewFileName(".svy")
+        f.mnuFileSave.PerformClick()
+        Using r As New BinaryReader(File.OpenRead(m_binaryFile))
+            ' Version, title, count; Q001's ID, text, sound, type, Not Sure, Admin Page Only, Page Break.
+            Assert.Equal({"V.1.7", "Next¦False", "2", "Q001", "", "", "1", "False", "True", "False"},
+                         {r.ReadString(), r.ReadString(), CStr(r.ReadInt32()), r.ReadString(), r.ReadString(), r.ReadString(), CStr(r.ReadInt32()), CStr(r.ReadBoolean()), CStr(r.ReadBoolean()), CStr(r.ReadBoolean())})
+        End Using
         Done(f)
     End Sub
 
