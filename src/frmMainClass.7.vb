@@ -552,9 +552,7 @@ Partial Public Class frmMainClass
             mnuEditCut.Visible = True
             mnuEditPaste.Visible = True
 
-            cbxGoTo.Items.Clear()
             For j = 1 To intQuestions
-                cbxGoTo.Items.Add(SurveyQ(j).QID)
                 For q = 1 To SurveyQ(j).index
                     ' After a shrink, targets at or past the new count are pulled back to
                     ' intQuestions - 1, the value that leads to the last question. Example:
@@ -563,7 +561,8 @@ Partial Public Class frmMainClass
                 Next
             Next
             ' Q001 is shown as Next shows it from the slot 0 placeholder: its type, answers and ticks
-            ' too, so nothing of the survey shown before is left in the panel.
+            ' too, so nothing of the survey shown before is left in the panel. Next also fills the
+            ' GoTo list.
             CurrentQuestion = 0
             btnNext_Click(btnNext, EventArgs.Empty)
 
