@@ -100,6 +100,11 @@ Partial Public Class frmMainClass
 
             gpbSurvey.Enabled = True
             bolFileOpen = True
+            ' As in Close: the survey before leaves no matrix header or pending Cut; the clipboard
+            ' is kept, so a Paste adds it as a copy.
+            intLastMatrixHeader = 0
+            bolCutCopy = False
+            txtQuestions.Enabled = True
             m_binaryFile = OpenFileDialog1.FileName
             Dim fs As New FileStream(m_binaryFile, FileMode.Open, FileAccess.Read)
             Dim r As New BinaryReader(fs)
@@ -324,6 +329,10 @@ Partial Public Class frmMainClass
         ReDim intAnswers(1)
         intQuestions = 0
         CurrentQuestion = 0
+        ' No matrix header or pending Cut of this survey carries over to the next one.
+        intLastMatrixHeader = 0
+        bolCutCopy = False
+        txtQuestions.Enabled = True
         bolFileOpen = False
         ' With no file name, the next Save asks for one.
         m_binaryFile = ""

@@ -53,6 +53,13 @@ Public Class EditMenuTests
         ' 2, pasted before Q003, still leads to Q003.
         Assert.Equal({"Q004", "Q002", "Q003", "Q001"}, {LeadsTo(1), LeadsTo(2), LeadsTo(3), LeadsTo(5)})
         Assert.Equal("Q003", SurveyQ(SurveyQ(2).AnswerNext(2) + 1).QID)
+        ' A Cut whose survey was closed by File > New takes nothing out of the new survey.
+        f.mnuEditCut.PerformClick()
+        AnswerDialogs("No")
+        f.mnuFileNew.PerformClick()
+        TypeQuestionCount(f, "3")
+        f.mnuEditPaste.PerformClick()
+        Assert.Equal({"Q004", "Q001", "Q002", "Q003"}, QIDs())
         Done(f)
     End Sub
 

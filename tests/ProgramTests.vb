@@ -18,12 +18,15 @@ Public Class ProgramTests
         Assert.True(f.gpbQuestion.Visible)
         Assert.Equal("Q001", f.gpbQuestion.Text)
         Assert.Equal({"Q001", "Q002", "Q003"}, f.cbxGoTo.Items.Cast(Of String)())
-        ' After a survey whose Q001 was a True/False with every box ticked, the new Q001 shows the
-        ' Label it holds, and a tick given there is the one saved.
+        ' After a survey whose Q001 was a True/False with every box ticked and whose Q002 was a
+        ' matrix header, the new survey takes its question count, its Q001 shows the Label it
+        ' holds, and a tick given there is the one saved.
         f.cbxQType.SelectedIndex = QType.TrueFalse
         For Each box As CheckBox In {f.cbxContinue, f.cbxPageBrk, f.cbxAdmin}
             Raise(box, "OnClick", EventArgs.Empty)
         Next
+        f.btnNext.PerformClick()
+        f.cbxQType.SelectedIndex = QType.MatrixColumnHeader
         AnswerDialogs("No")
         f.mnuFileNew.PerformClick()
         f.txtSurveyTitle.Text = "Next"
@@ -70,14 +73,20 @@ Public Class ProgramTests
         m_binaryFile = survey
         f.mnuFileSave.PerformClick()
         Dim before As String = Describe()
-        Done(f)
 
-        f = NewMainForm()
-        AnswerDialogs(survey)
+        ' Opened over a survey with a matrix header and a pending Cut: the multiple-choice Q001
+        ' offers no Continue Matrix, and a Paste adds the cut question as a copy.
+        f.cbxQType.SelectedIndex = QType.MatrixColumnHeader
+        f.mnuEditCut.PerformClick()
+        AnswerDialogs("No", survey)
         f.mnuFileOpen.PerformClick()
         Assert.Equal(before, Describe())
         Assert.Contains("Blue", before)
         Assert.Contains("LogicQ=2,>,5,Too many", before)
+        Assert.False(f.cbxContinue.Enabled)
+        Assert.True(f.txtQuestions.Enabled)
+        f.mnuEditPaste.PerformClick()
+        Assert.Equal({"Q005", "Q001", "Q002", "Q003", "Q004"}, Enumerable.Range(1, intQuestions).Select(Function(i) SurveyQ(i).QID))
         Done(f)
     End Sub
 End Class
