@@ -2,10 +2,6 @@
 ''' The Edit menu: Cut, Copy and Paste, Insert Question and Delete Question.
 ''' </summary>
 Public Class EditMenuTests
-    Private Function QIDs() As String()
-        Return Enumerable.Range(1, intQuestions).Select(Function(i) SurveyQ(i).QID).ToArray()
-    End Function
-
     ''' <summary>
     ''' The ID of the question that answer 1 of question q leads to, as its Next Question list shows it.
     ''' </summary>

@@ -86,7 +86,7 @@ Public Class ProgramTests
         Assert.False(f.cbxContinue.Enabled)
         Assert.True(f.txtQuestions.Enabled)
         f.mnuEditPaste.PerformClick()
-        Assert.Equal({"Q005", "Q001", "Q002", "Q003", "Q004"}, Enumerable.Range(1, intQuestions).Select(Function(i) SurveyQ(i).QID))
+        Assert.Equal({"Q005", "Q001", "Q002", "Q003", "Q004"}, QIDs())
         Done(f)
     End Sub
 End Class

@@ -120,6 +120,13 @@ Module Ui
     End Function
 
     ''' <summary>
+    ''' The IDs of the survey's questions, in order.
+    ''' </summary>
+    Public Function QIDs() As String()
+        Return Enumerable.Range(1, intQuestions).Select(Function(i) SurveyQ(i).QID).ToArray()
+    End Function
+
+    ''' <summary>
     ''' The questions as text: ID, type, text, and each answer's text, next question and value.
     ''' </summary>
     Public Function Describe() As String
