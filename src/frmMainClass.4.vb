@@ -115,8 +115,8 @@ Partial Public Class frmMainClass
             aString = r.ReadString
             sVersion = Split(aString, ".")
             ' Versions are compared as numbers, not as text, so 1.07 is below 1.6 and "1.10" reads
-            ' as 1.1.
-            Dim dblFileVersion As Double = Double.Parse(sVersion(1) & "." & sVersion(2))
+            ' as 1.1. The point is read as a decimal point whatever the culture.
+            Dim dblFileVersion As Double = Double.Parse(sVersion(1) & "." & sVersion(2), Globalization.CultureInfo.InvariantCulture)
             SurveyTitle = r.ReadString
             ' The title may carry a trailing "¦"-separated flag; the last part is read with CBool
             ' and only ever ticks cbxQID, never clears it.

@@ -89,7 +89,7 @@ Partial Public Class frmMainClass
 		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(1) = cbxNextQMatrix.SelectedIndex
 	End Sub
 	Private Sub cbxNextQNotSure_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQNotSure.SelectedIndexChanged
-		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(1) = cbxNextQNotSure.SelectedIndex
+		If bolFileOpen = False Then SurveyQ(CurrentQuestion).AnswerNext(3) = cbxNextQNotSure.SelectedIndex
 	End Sub
 	Private Sub cbxPageBrk_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxPageBrk.CheckedChanged
 		SurveyQ(CurrentQuestion).PageBrk = cbxPageBrk.Checked
@@ -165,10 +165,12 @@ Partial Public Class frmMainClass
 			txtAnswers.Text = intAnswers(CurrentQuestion)
             ' -1 marks no selection, so btnUpdate does nothing until an item is picked again.
             TextBox1.Text = -1
-		Else
+		ElseIf cbxList.Items.Count = 1 Then
 			' The last remaining item is blanked, not removed, so item 0 always exists; btnAdd
-			' treats a blank item 0 as the first answer still being entered.
+			' treats a blank item 0 as the first answer still being entered. With more items and
+			' none selected, nothing is deleted.
 			cbxList.Items.Item(0) = ""
+			SurveyQ(CurrentQuestion)(1) = ""
             TextBox1.Text = -1
 			txtValueList.Text = ""
 		End If
@@ -241,7 +243,8 @@ Partial Public Class frmMainClass
         End If
     End Sub
 	Private Sub btnGo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGo.Click
-		' cbxGoTo is zero-based and questions are one-based.
+		' cbxGoTo is zero-based and questions are one-based. With no entry chosen, GO does nothing.
+		If cbxGoTo.SelectedIndex < 0 Then Exit Sub
 		CurrentQuestion = cbxGoTo.SelectedIndex + 1
 		' Setting this text fires txtAnswers_TextChanged, which can update intAnswers and refresh
 		' before the rest of the fields are loaded.
@@ -317,8 +320,9 @@ Partial Public Class frmMainClass
 		If bolFileOpen = False Then
             ' The fill-in length is kept in answer value slot 0.
             SurveyQ(CurrentQuestion).AnswerValue(0) = txtLengthFillIn.Text
-			If Len(txtPrompt.Text) > Val(txtLengthFillIn.Text) Then
-				' Example: a length of 10 cuts a 14-character prompt to its first 10 characters.
+			If Val(txtLengthFillIn.Text) > 0 And Len(txtPrompt.Text) > Val(txtLengthFillIn.Text) Then
+				' Example: a length of 10 cuts a 14-character prompt to its first 10 characters. An
+				' empty or non-numeric length (0, which MaxLength takes as no limit) cuts nothing.
 				' This fires txtPrompt_TextChanged, which stores the shortened prompt.
 				txtPrompt.Text = Mid(txtPrompt.Text, 1, Val(txtLengthFillIn.Text))
 			End If
@@ -372,7 +376,7 @@ Partial Public Class frmMainClass
     End Sub
 
     Private Sub mnuEditPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEditPaste.Click
-        Dim i, l As Integer
+        Dim i, l, src As Integer
         ' Paste opens a slot as Insert Question does; at the demo limit nothing is pasted.
         If AddNewQuestion(CurrentQuestion) = 0 Then Exit Sub
         MoveUpOne(CurrentQuestion)
@@ -391,19 +395,23 @@ Partial Public Class frmMainClass
             End If
         Next
         ' A cut keeps the source's QID and then takes the source out as Delete Question does; a
-        ' source at or after the paste position is one higher now. Clearing the flag makes a second
-        ' paste of the same clipboard act as a copy.
+        ' source at or after the paste position is one higher now. intCutSrc keeps the position
+        ' the clipboard was taken from, and clearing the flag makes a second paste of the same
+        ' clipboard act as a copy.
         If bolCutCopy = True Then
-            If intCutSrc >= CurrentQuestion Then intCutSrc = intCutSrc + 1
-            SurveyQ(CurrentQuestion).QID = SurveyQ(intCutSrc).QID
+            src = intCutSrc
+            If src >= CurrentQuestion Then src = src + 1
+            SurveyQ(CurrentQuestion).QID = SurveyQ(src).QID
             ' Any other answer that jumped to the cut question now jumps to its pasted position.
             For l = 1 To intQuestions
                 For i = 0 To SurveyQ(l).index
-                    If l <> CurrentQuestion And SurveyQ(l).AnswerNext(i) = intCutSrc - 1 Then SurveyQ(l).AnswerNext(i) = CurrentQuestion - 1
+                    If l <> CurrentQuestion And SurveyQ(l).AnswerNext(i) = src - 1 Then SurveyQ(l).AnswerNext(i) = CurrentQuestion - 1
                 Next
             Next
             intQuestions = intQuestions - 1
-            MoveDownOne(intCutSrc)
+            MoveDownOne(src)
+            ' Taking out a source before the pasted question moves it down one, and it stays shown.
+            If src < CurrentQuestion Then CurrentQuestion = CurrentQuestion - 1
             bolCutCopy = False
         End If
 

@@ -69,8 +69,9 @@ Partial Public Class frmMainClass
         rectF.Y = e.MarginBounds.Top
         ' lBottomMargin holds the margin height, so top plus height is the bottom edge. A question
         ' is placed while its end stays within two box sizes past that edge. Example: top 100,
-        ' height 900 and box size 9 allow an end up to 1018.
-        Do While (lBottomMargin + lTopMargin + (CheckBoxSize * 2)) >= (rectF.Y + LineCount) And printQuestion <= intQuestions
+        ' height 900 and box size 9 allow an end up to 1018. A question taller than that is placed
+        ' at the top of a column, so printing still moves on.
+        Do While ((lBottomMargin + lTopMargin + (CheckBoxSize * 2)) >= (rectF.Y + LineCount) Or rectF.Y = lTopMargin) And printQuestion <= intQuestions
             ' Column 2 starts Col + 5 past the left margin, just right of the divider drawn at the
             ' centre.
             rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col + 5))
@@ -249,6 +250,10 @@ Partial Public Class frmMainClass
             e.HasMorePages = False
         End If
         myBrush.Dispose()
+        myPen.Dispose()
+        printFont.Dispose()
+        boldFont.Dispose()
+        curPrintSF.Dispose()
 
     End Sub
 
@@ -289,6 +294,7 @@ Partial Public Class frmMainClass
                 GetLineCount = curSize.Height + Qfont.Height * 2.5
 
         End Select
+        Qfont.Dispose()
     End Function
 
     Private Function AddNewQuestion(ByVal CurrentQuestion As Integer) As Integer

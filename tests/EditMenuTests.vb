@@ -49,6 +49,22 @@ Public Class EditMenuTests
         ' 2, pasted before Q003, still leads to Q003.
         Assert.Equal({"Q004", "Q002", "Q003", "Q001"}, {LeadsTo(1), LeadsTo(2), LeadsTo(3), LeadsTo(5)})
         Assert.Equal("Q003", SurveyQ(SurveyQ(2).AnswerNext(2) + 1).QID)
+        ' Pasted again, on Q005, the cut question is a copy that still leads on.
+        For i As Integer = 1 To 3
+            f.btnNext.PerformClick()
+        Next
+        f.mnuEditPaste.PerformClick()
+        Assert.Equal({"Q001", "Q004", "Q002", "Q003", "Q006", "Q005"}, QIDs())
+        Assert.Equal("Q005", LeadsTo(5))
+        ' Q001 cut and pasted on Q002 stands before Q002 and is the question shown.
+        f.cbxGoTo.SelectedIndex = 0
+        f.btnGo.PerformClick()
+        f.mnuEditCut.PerformClick()
+        f.cbxGoTo.SelectedIndex = 2
+        f.btnGo.PerformClick()
+        f.mnuEditPaste.PerformClick()
+        Assert.Equal({"Q004", "Q001", "Q002", "Q003", "Q006", "Q005"}, QIDs())
+        Assert.Equal({"Q001", "Q001"}, {f.txtQID.Text, SurveyQ(CurrentQuestion).QID})
         ' A Cut whose survey was closed by File > New takes nothing out of the new survey.
         f.mnuEditCut.PerformClick()
         AnswerDialogs("No")

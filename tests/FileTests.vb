@@ -32,7 +32,14 @@ Public Class FileTests
         End Using
         Dim f As frmMainClass = NewMainForm()
         AnswerDialogs(survey)
-        f.mnuFileOpen.PerformClick()
+        ' Read where the decimal separator is a comma.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            f.mnuFileOpen.PerformClick()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Assert.Equal("Old survey", f.txtSurveyTitle.Text)
         Assert.True(f.cbxQID.Checked)
         Assert.Equal({QType.MultipleChoiceChooseOne, QType.SectionHeader, QType.MultipleChoiceChooseOne, QType.Label, QType.TrueFalse, QType.MatrixColumnHeader, QType.List, QType.FillIn},
@@ -133,15 +140,18 @@ Public Class FileTests
         AddHandler f.thePrintDocument.PrintPage, Sub(sender As Object, e As PrintPageEventArgs)
                                                      pages.Add(pageNum)
                                                      lastQuestions.Add(printQuestion - 1)
+                                                     If pages.Count = 30 Then e.HasMorePages = False
                                                  End Sub
         f.thePrintDocument.PrintController = New PreviewPrintController()
-        ' Printed twice: each run numbers its pages from 1.
+        ' Printed twice: each run numbers its pages from 1. The second run has a Q001 taller than
+        ' a page, which is printed too.
         For run As Integer = 1 To 2
+            If run = 2 Then SurveyQ(1).a = String.Join(" ", Enumerable.Repeat("A long question.", 400))
             pages.Clear()
             lastQuestions.Clear()
             AnswerDialogs("OK")
             f.mnuFilePrint.PerformClick()
-            Assert.True(pages.Count > 1)
+            Assert.InRange(pages.Count, 2, 29)
             Assert.Equal(Enumerable.Range(1, pages.Count), pages)
             Assert.Equal(lastQuestions.OrderBy(Function(q) q).Distinct(), lastQuestions)
             Assert.Equal(25, lastQuestions.Last())

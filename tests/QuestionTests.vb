@@ -30,6 +30,9 @@ Public Class QuestionTests
         f.cbxGoTo.SelectedIndex = 0
         f.btnGo.PerformClick()
         Assert.Equal({"Q001", "Text 1", "Label"}, {f.txtQID.Text, f.txtQuestionText.Text, f.cbxQType.Text})
+        ' GO with no entry chosen stays on the question.
+        f.btnGo.PerformClick()
+        Assert.Equal({"Q001", "Q001"}, {f.txtQID.Text, SurveyQ(CurrentQuestion).QID})
         Done(f)
     End Sub
 

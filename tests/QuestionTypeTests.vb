@@ -135,6 +135,12 @@ Public Class QuestionTypeTests
         Assert.Equal({"TRUE", "FALSE", "NOT SURE"}, {SurveyQ(2)(1), SurveyQ(2)(2), SurveyQ(2)(3)})
         Assert.Equal({"T", "F", "NS"}, {SurveyQ(2).AnswerValue(1), SurveyQ(2).AnswerValue(2), SurveyQ(2).AnswerValue(3)})
         Assert.True(f.txtValueNotSure.Visible)
+        ' Each answer keeps its own next question, also after the question is shown again.
+        f.cbxNextQTrue.SelectedIndex = 0
+        f.cbxNextQNotSure.SelectedIndex = 1
+        f.btnPrev.PerformClick()
+        f.btnNext.PerformClick()
+        Assert.Equal({0, 2, 1}, {SurveyQ(2).AnswerNext(1), SurveyQ(2).AnswerNext(2), SurveyQ(2).AnswerNext(3)})
         Done(f)
     End Sub
 
@@ -161,6 +167,13 @@ Public Class QuestionTypeTests
         Assert.Equal({"Bee", "C"}, f.cbxList.Items.Cast(Of String)())
         Assert.Equal({"Bee", "C"}, {SurveyQ(1)(1), SurveyQ(1)(2)})
         Assert.Equal(2, SurveyQ(1).index)
+        ' Delete with no answer selected deletes none; the last answer is blanked in both.
+        f.btnDelete.PerformClick()
+        Assert.Equal({"Bee", "C"}, f.cbxList.Items.Cast(Of String)())
+        f.cbxList.SelectedIndex = 1
+        f.btnDelete.PerformClick()
+        f.btnDelete.PerformClick()
+        Assert.Equal({"", ""}, {f.cbxList.Items(0), SurveyQ(1)(1)})
         Done(f)
     End Sub
 
@@ -175,6 +188,12 @@ Public Class QuestionTypeTests
         Pump()
         Assert.Equal("abcdefghij", f.txtPrompt.Text)
         Assert.Equal({"abcdefghij", "10"}, {SurveyQ(1)(1), SurveyQ(1).AnswerValue(0)})
+        ' An empty length cuts nothing.
+        f.txtLengthFillIn.Focus()
+        f.txtLengthFillIn.Text = ""
+        f.txtPrompt.Focus()
+        Pump()
+        Assert.Equal({"abcdefghij", "abcdefghij"}, {f.txtPrompt.Text, SurveyQ(1)(1)})
         Done(f)
     End Sub
 End Class
