@@ -50,7 +50,7 @@ Public Class Question
             m_QType = Value
         End Set
     End Property
-    Public Property a() As String
+    Public Property QText() As String
         Get
             Return m_Question
         End Get
@@ -295,7 +295,7 @@ Public Class Question
     Public Sub SetEqualTo(ByRef question As Question)
         m_QID = question.QID
         m_QType = question.QType
-        m_Question = question.a
+        m_Question = question.QText
         m_QNumber = question.QNumber
         m_QHeight = question.Height
         m_DefaultAnswer = question.DefaultAnswer

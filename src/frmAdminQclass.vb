@@ -30,7 +30,7 @@ Public Class frmAdminQclass
 		Dim i As Integer
 		Dim aControl As Control
 		pnlAnswers.Controls.Clear()
-		lblQuestion.Text = SurveyQ(AdminQ).a
+		lblQuestion.Text = SurveyQ(AdminQ).QText
 		Select Case SurveyQ(AdminQ).QType
 			Case QType.MultipleChoiceChooseOne, QType.TrueFalse, QType.MultipleChoiceChooseMultiple
 				For i = 1 To SurveyQ(AdminQ).index

@@ -12,15 +12,15 @@ Partial Public Class frmMainClass
         If CurrentQuestion > 0 Then
             Dim aNumber As Integer
             If ShowQID Then
-                lblSize.Text = SurveyQ(CurrentQuestion).a & " (" & SurveyQ(CurrentQuestion).QID & ")"
+                lblSize.Text = SurveyQ(CurrentQuestion).QText & " (" & SurveyQ(CurrentQuestion).QID & ")"
             Else
-                lblSize.Text = SurveyQ(CurrentQuestion).a
+                lblSize.Text = SurveyQ(CurrentQuestion).QText
             End If
             Select Case SurveyQ(CurrentQuestion).QType
                 Case QType.SectionHeader
                     ' Section headers are measured with the bold label and without the QID suffix
                     ' added above.
-                    lblSizeBold.Text = SurveyQ(CurrentQuestion).a
+                    lblSizeBold.Text = SurveyQ(CurrentQuestion).QText
                     Dim aSize As SizeF
                     ' MeasureString wraps at the given width, 240 here, so the height grows with
                     ' the number of wrapped lines.
@@ -29,7 +29,7 @@ Partial Public Class frmMainClass
                     lblSizeBold.Height = aSize.Height
                 Case QType.Label
                     ' Labels also drop the QID suffix before measuring.
-                    lblSize.Text = SurveyQ(CurrentQuestion).a
+                    lblSize.Text = SurveyQ(CurrentQuestion).QText
                     Dim aSize As SizeF
                     aSize = e.Graphics.MeasureString(lblSize.Text, lblSize.Font, 240)
                     SurveyQ(CurrentQuestion).Height = aSize.Height
@@ -139,7 +139,7 @@ Partial Public Class frmMainClass
                 aString = r.ReadString
                 SurveyQ(aNumber) = New Question(aString, aNumber)
 
-                SurveyQ(aNumber).a = r.ReadString  'Read In Q Text
+                SurveyQ(aNumber).QText = r.ReadString  'Read In Q Text
                 SurveyQ(aNumber).SoundName = r.ReadString
                 ' Before 1.07 the type is stored as text in either long or short form. An unknown
                 ' string leaves QType unchanged.
@@ -223,7 +223,7 @@ Partial Public Class frmMainClass
             txtQID.Text = gpbQuestion.Text
             ' The number box starts at 0 here rather than at question 1's QNumber.
             txtQNum.Text = 0
-            txtQuestionText.Text = SurveyQ(1).a
+            txtQuestionText.Text = SurveyQ(1).QText
             txtQuestionSound.Text = SurveyQ(1).SoundName
             Select Case SurveyQ(1).QType
                 Case QType.SectionHeader
@@ -362,7 +362,7 @@ Partial Public Class frmMainClass
         ClearQuestion(aNumber)
         gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
         txtQID.Text = SurveyQ(CurrentQuestion).QID
-        txtQuestionText.Text = SurveyQ(CurrentQuestion).a
+        txtQuestionText.Text = SurveyQ(CurrentQuestion).QText
         txtQuestionSound.Text = SurveyQ(CurrentQuestion).SoundName
         txtQuestions.Text = Str(intQuestions)
         Select Case SurveyQ(CurrentQuestion).QType
@@ -404,7 +404,7 @@ Partial Public Class frmMainClass
             CurrentQuestion = aNumber
             gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
             txtQID.Text = SurveyQ(CurrentQuestion).QID
-            txtQuestionText.Text = SurveyQ(CurrentQuestion).a
+            txtQuestionText.Text = SurveyQ(CurrentQuestion).QText
             txtQuestionSound.Text = SurveyQ(CurrentQuestion).SoundName
             txtQuestions.Text = Str(intQuestions)
             Select Case SurveyQ(CurrentQuestion).QType
@@ -498,7 +498,7 @@ Partial Public Class frmMainClass
             txtQNum.Text = SurveyQ(CurrentQuestion).QNumber
             gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
             txtQID.Text = SurveyQ(CurrentQuestion).QID
-            txtQuestionText.Text = SurveyQ(CurrentQuestion).a
+            txtQuestionText.Text = SurveyQ(CurrentQuestion).QText
             txtQuestionSound.Text = SurveyQ(CurrentQuestion).SoundName
 
             Select Case SurveyQ(CurrentQuestion).QType
@@ -566,7 +566,7 @@ Partial Public Class frmMainClass
             txtQNum.Text = SurveyQ(CurrentQuestion).QNumber
             gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
             txtQID.Text = SurveyQ(CurrentQuestion).QID
-            txtQuestionText.Text = SurveyQ(CurrentQuestion).a
+            txtQuestionText.Text = SurveyQ(CurrentQuestion).QText
             txtQuestionSound.Text = SurveyQ(CurrentQuestion).SoundName
             Select Case SurveyQ(CurrentQuestion).QType
                 Case QType.SectionHeader
@@ -631,7 +631,7 @@ Partial Public Class frmMainClass
 
     Private Sub txtQuestionText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQuestionText.TextChanged
         ' Skipped while loading, so filling the box does not overwrite question text.
-        If bolFileOpen = False Then SurveyQ(CurrentQuestion).a = txtQuestionText.Text
+        If bolFileOpen = False Then SurveyQ(CurrentQuestion).QText = txtQuestionText.Text
 
     End Sub
 

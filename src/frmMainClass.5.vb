@@ -252,7 +252,7 @@ Partial Public Class frmMainClass
 		txtQNum.Text = SurveyQ(CurrentQuestion).QNumber
         gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
         txtQID.Text = SurveyQ(CurrentQuestion).QID
-		txtQuestionText.Text = SurveyQ(CurrentQuestion).a
+		txtQuestionText.Text = SurveyQ(CurrentQuestion).QText
         txtQuestionSound.Text = SurveyQ(CurrentQuestion).SoundName
 		Select Case SurveyQ(CurrentQuestion).QType
 			Case QType.SectionHeader
@@ -420,7 +420,7 @@ Partial Public Class frmMainClass
         intAnswers(CurrentQuestion) = SurveyQ(CurrentQuestion).index
         gpbQuestion.Text = SurveyQ(CurrentQuestion).QID
         txtQID.Text = SurveyQ(CurrentQuestion).QID
-        txtQuestionText.Text = SurveyQ(CurrentQuestion).a
+        txtQuestionText.Text = SurveyQ(CurrentQuestion).QText
         txtQuestionSound.Text = SurveyQ(CurrentQuestion).SoundName
         txtQuestions.Text = Str(intQuestions)
 

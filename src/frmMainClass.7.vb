@@ -82,12 +82,12 @@ Partial Public Class frmMainClass
             Select Case SurveyQ(printQuestion).QType
                 Case QType.SectionHeader
                     rectF.Y = rectF.Y + CheckBoxSize
-                    e.Graphics.DrawString(SurveyQ(printQuestion).a, boldFont, myBrush, rectF)
+                    e.Graphics.DrawString(SurveyQ(printQuestion).QText, boldFont, myBrush, rectF)
                 Case QType.Label
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
-                    If Len(SurveyQ(printQuestion).a) > 0 Then
-                        e.Graphics.DrawString(SurveyQ(printQuestion).a, printFont, myBrush, rectF)
+                    If Len(SurveyQ(printQuestion).QText) > 0 Then
+                        e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
                         ' The frame sits half a box size up and left of the text and is drawn only
                         ' for non-empty text.
                         e.Graphics.DrawRectangle(myPen, rectF.X - (CheckBoxSize / 2), rectF.Y - (CheckBoxSize / 2), rectF.Width, rectF.Height)
@@ -96,8 +96,8 @@ Partial Public Class frmMainClass
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
-                    e.Graphics.DrawString(SurveyQ(printQuestion).a, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).a, printFont, Col - CheckBoxIndent)
+                    e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
+                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
                     rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
                     Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
@@ -106,8 +106,8 @@ Partial Public Class frmMainClass
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
-                    e.Graphics.DrawString(SurveyQ(printQuestion).a, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).a, printFont, Col - CheckBoxIndent)
+                    e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
+                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
                     rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
                     Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
@@ -117,13 +117,13 @@ Partial Public Class frmMainClass
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
-                    e.Graphics.DrawString(SurveyQ(printQuestion).a, printFont, myBrush, rectF)
+                    e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
                 Case QType.TrueFalse ' True/False
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
-                    e.Graphics.DrawString(SurveyQ(printQuestion).a, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).a, printFont, Col - CheckBoxIndent)
+                    e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
+                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
                     rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
                     Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
@@ -133,8 +133,8 @@ Partial Public Class frmMainClass
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
-                    e.Graphics.DrawString(SurveyQ(printQuestion).a, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).a, printFont, Col - CheckBoxIndent)
+                    e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
+                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
                     rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
                     Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
@@ -144,8 +144,8 @@ Partial Public Class frmMainClass
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
-                    e.Graphics.DrawString(SurveyQ(printQuestion).a, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).a, printFont, Col - CheckBoxIndent)
+                    e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
+                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
                     rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
                     Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
@@ -269,13 +269,13 @@ Partial Public Class frmMainClass
 
         Select Case SurveyQ(q).QType
             Case QType.SectionHeader
-                curSize = e.Graphics.MeasureString(SurveyQ(q).a, Qfont, colWidth)
+                curSize = e.Graphics.MeasureString(SurveyQ(q).QText, Qfont, colWidth)
                 GetLineCount = curSize.Height + (Qfont.Height / 2)
             Case QType.Label
-                curSize = e.Graphics.MeasureString(SurveyQ(q).a, printFont, colWidth - indent1)
+                curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
                 GetLineCount = curSize.Height
             Case QType.MultipleChoiceChooseOne, QType.MultipleChoiceChooseMultiple, QType.TrueFalse, QType.List
-                curSize = e.Graphics.MeasureString(SurveyQ(q).a, printFont, colWidth - indent1)
+                curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
                 GetLineCount = curSize.Height
                 For i = 1 To SurveyQ(q).index
                     ' Answers are measured at colWidth - indent2, the same width the print routine
@@ -286,10 +286,10 @@ Partial Public Class frmMainClass
                 ' One bold line is added for the QID printed under the question text.
                 GetLineCount = GetLineCount + Qfont.Height
             Case QType.MatrixColumnHeader
-                curSize = e.Graphics.MeasureString(SurveyQ(q).a, printFont, colWidth - indent1)
+                curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
                 GetLineCount = curSize.Height
             Case QType.FillIn
-                curSize = e.Graphics.MeasureString(SurveyQ(q).a, printFont, colWidth - indent1)
+                curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
                 ' Two and a half bold lines cover the QID and the answer box below it.
                 GetLineCount = curSize.Height + Qfont.Height * 2.5
 
@@ -380,7 +380,7 @@ Partial Public Class frmMainClass
 
         ' The cleared slot takes its QID from the total count, not from j.
         SurveyQ(j).QID = "Q" & Format(intQuestions, "000")
-        SurveyQ(j).a = ""
+        SurveyQ(j).QText = ""
         SurveyQ(j).QType = QType.Label
         SurveyQ(j).SoundName = ""
         SurveyQ(j).CheckBox = False
@@ -453,7 +453,7 @@ Partial Public Class frmMainClass
             CurrentQuestion = qnum
             Me.Refresh()
             streamOut.Write(SurveyQ(qnum).QID)
-            streamOut.Write(SurveyQ(qnum).a)
+            streamOut.Write(SurveyQ(qnum).QText)
             streamOut.Write(SurveyQ(qnum).SoundName)
             streamOut.Write(CInt(SurveyQ(qnum).QType))
             streamOut.Write(SurveyQ(qnum).CheckBox)

@@ -21,7 +21,7 @@ Public Class EditMenuTests
         f.btnNext.PerformClick()
         f.mnuEditPaste.PerformClick()
         Assert.Equal({"Q001", "Q002", "Q005", "Q003", "Q004"}, QIDs())
-        Assert.Equal({"Second", "Second"}, {SurveyQ(2).a, SurveyQ(3).a})
+        Assert.Equal({"Second", "Second"}, {SurveyQ(2).QText, SurveyQ(3).QText})
         ' The copy, pasted before the question it jumps to, still leads to it.
         Assert.Equal({"Q004", "Q004", "Q004", "Q001"}, {LeadsTo(1), LeadsTo(3), LeadsTo(4), LeadsTo(5)})
         Done(f)
@@ -44,7 +44,7 @@ Public Class EditMenuTests
         f.btnPrev.PerformClick()
         f.mnuEditPaste.PerformClick()
         Assert.Equal({"Q001", "Q004", "Q002", "Q003", "Q005"}, QIDs())
-        Assert.Equal("Fourth", SurveyQ(2).a)
+        Assert.Equal("Fourth", SurveyQ(2).QText)
         ' The jump to the cut question follows it; its own answer 1 still leads on, and its answer
         ' 2, pasted before Q003, still leads to Q003.
         Assert.Equal({"Q004", "Q002", "Q003", "Q001"}, {LeadsTo(1), LeadsTo(2), LeadsTo(3), LeadsTo(5)})

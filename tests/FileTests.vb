@@ -45,7 +45,7 @@ Public Class FileTests
         Assert.Equal({QType.MultipleChoiceChooseOne, QType.SectionHeader, QType.MultipleChoiceChooseOne, QType.Label, QType.TrueFalse, QType.MatrixColumnHeader, QType.List, QType.FillIn},
                      Enumerable.Range(1, 8).Select(Function(q) SurveyQ(q).QType).ToArray())
         Assert.Equal({0, 0, 1, 0, 2, 0, 3, 4}, Enumerable.Range(1, 8).Select(Function(q) SurveyQ(q).QNumber).ToArray())
-        Assert.Equal({"Text 3", "Answer 2", "V2", "3"}, {SurveyQ(3).a, SurveyQ(3)(2), SurveyQ(3).AnswerValue(2), CStr(SurveyQ(3).AnswerNext(2))})
+        Assert.Equal({"Text 3", "Answer 2", "V2", "3"}, {SurveyQ(3).QText, SurveyQ(3)(2), SurveyQ(3).AnswerValue(2), CStr(SurveyQ(3).AnswerNext(2))})
         Assert.Equal({"TRUE", "FALSE"}, {SurveyQ(5)(1), SurveyQ(5)(2)})
         Assert.Equal(0, SurveyQ(8).AnswerNext(1))
         Done(f)
@@ -146,7 +146,7 @@ Public Class FileTests
         ' Printed twice: each run numbers its pages from 1. The second run has a Q001 taller than
         ' a page, which is printed too.
         For run As Integer = 1 To 2
-            If run = 2 Then SurveyQ(1).a = String.Join(" ", Enumerable.Repeat("A long question.", 400))
+            If run = 2 Then SurveyQ(1).QText = String.Join(" ", Enumerable.Repeat("A long question.", 400))
             pages.Clear()
             lastQuestions.Clear()
             AnswerDialogs("OK")

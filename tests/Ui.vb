@@ -133,7 +133,7 @@ Module Ui
         Dim s As String = ""
         For i As Integer = 1 To intQuestions
             Dim q As Question = SurveyQ(i)
-            s &= q.QID & "|" & q.QType.ToString() & "|" & q.a & "|LogicQ=" & q.LogicQ & "," & q.LogicCompare & "," & q.LogicConst & "," & q.LogicPrompt
+            s &= q.QID & "|" & q.QType.ToString() & "|" & q.QText & "|LogicQ=" & q.LogicQ & "," & q.LogicCompare & "," & q.LogicConst & "," & q.LogicPrompt
             For j As Integer = 0 To q.index
                 s &= "|" & q(j) & ">" & q.AnswerNext(j) & "=" & q.AnswerValue(j)
             Next
