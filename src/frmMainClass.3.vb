@@ -44,13 +44,13 @@ Partial Public Class frmMainClass
         Me.mnuFileNew = New System.Windows.Forms.MenuItem()
         Me.mnuFileOpen = New System.Windows.Forms.MenuItem()
         Me.mnuFileClose = New System.Windows.Forms.MenuItem()
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem()
+        Me.mnuFileSep1 = New System.Windows.Forms.MenuItem()
         Me.mnuFileSave = New System.Windows.Forms.MenuItem()
         Me.mnuFileSaveAs = New System.Windows.Forms.MenuItem()
-        Me.MenuItem3 = New System.Windows.Forms.MenuItem()
+        Me.mnuFileSep2 = New System.Windows.Forms.MenuItem()
         Me.mnuFilePrintSet = New System.Windows.Forms.MenuItem()
         Me.mnuFilePrint = New System.Windows.Forms.MenuItem()
-        Me.MenuItem4 = New System.Windows.Forms.MenuItem()
+        Me.mnuFileSep3 = New System.Windows.Forms.MenuItem()
         Me.mnuFilePreload = New System.Windows.Forms.MenuItem()
         Me.mnuFileExit = New System.Windows.Forms.MenuItem()
         Me.mnuEdit = New System.Windows.Forms.MenuItem()
@@ -104,7 +104,7 @@ Partial Public Class frmMainClass
         Me.lblSize = New System.Windows.Forms.Label()
         Me.lblAnswer = New System.Windows.Forms.Label()
         Me.gpbList = New System.Windows.Forms.GroupBox()
-        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.txtListIndex = New System.Windows.Forms.TextBox()
         Me.btnUpdate = New System.Windows.Forms.Button()
         Me.btnMoveDn = New System.Windows.Forms.Button()
         Me.btnMoveUp = New System.Windows.Forms.Button()
@@ -410,7 +410,7 @@ Partial Public Class frmMainClass
         'mnuFile
         '
         Me.mnuFile.Index = 0
-        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileClose, Me.MenuItem2, Me.mnuFileSave, Me.mnuFileSaveAs, Me.MenuItem3, Me.mnuFilePrintSet, Me.mnuFilePrint, Me.MenuItem4, Me.mnuFilePreload, Me.mnuFileExit})
+        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileClose, Me.mnuFileSep1, Me.mnuFileSave, Me.mnuFileSaveAs, Me.mnuFileSep2, Me.mnuFilePrintSet, Me.mnuFilePrint, Me.mnuFileSep3, Me.mnuFilePreload, Me.mnuFileExit})
         Me.mnuFile.Text = "&File"
         '
         'mnuFileNew
@@ -429,10 +429,10 @@ Partial Public Class frmMainClass
         Me.mnuFileClose.Index = 2
         Me.mnuFileClose.Text = "&Close"
         '
-        'MenuItem2
+        'mnuFileSep1
         '
-        Me.MenuItem2.Index = 3
-        Me.MenuItem2.Text = "-"
+        Me.mnuFileSep1.Index = 3
+        Me.mnuFileSep1.Text = "-"
         '
         'mnuFileSave
         '
@@ -446,10 +446,10 @@ Partial Public Class frmMainClass
         Me.mnuFileSaveAs.Index = 5
         Me.mnuFileSaveAs.Text = "Save&As"
         '
-        'MenuItem3
+        'mnuFileSep2
         '
-        Me.MenuItem3.Index = 6
-        Me.MenuItem3.Text = "-"
+        Me.mnuFileSep2.Index = 6
+        Me.mnuFileSep2.Text = "-"
         '
         'mnuFilePrintSet
         '
@@ -463,10 +463,10 @@ Partial Public Class frmMainClass
         Me.mnuFilePrint.Index = 8
         Me.mnuFilePrint.Text = "&Print"
         '
-        'MenuItem4
+        'mnuFileSep3
         '
-        Me.MenuItem4.Index = 9
-        Me.MenuItem4.Text = "-"
+        Me.mnuFileSep3.Index = 9
+        Me.mnuFileSep3.Text = "-"
         '
         'mnuFilePreload
         '
@@ -898,7 +898,7 @@ Partial Public Class frmMainClass
         '
         'gpbList
         '
-        Me.gpbList.Controls.Add(Me.TextBox1)
+        Me.gpbList.Controls.Add(Me.txtListIndex)
         Me.gpbList.Controls.Add(Me.btnUpdate)
         Me.gpbList.Controls.Add(Me.btnMoveDn)
         Me.gpbList.Controls.Add(Me.btnMoveUp)
@@ -918,15 +918,15 @@ Partial Public Class frmMainClass
         Me.gpbList.Text = "List"
         Me.gpbList.Visible = False
         '
-        'TextBox1
+        'txtListIndex
         '
-        Me.TextBox1.Location = New System.Drawing.Point(232, 72)
-        Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(48, 20)
-        Me.TextBox1.TabIndex = 31
-        Me.TextBox1.Text = "TextBox1"
-        Me.TextBox1.Visible = False
-        Me.TextBox1.WordWrap = False
+        Me.txtListIndex.Location = New System.Drawing.Point(232, 72)
+        Me.txtListIndex.Name = "txtListIndex"
+        Me.txtListIndex.Size = New System.Drawing.Size(48, 20)
+        Me.txtListIndex.TabIndex = 31
+        Me.txtListIndex.Text = "txtListIndex"
+        Me.txtListIndex.Visible = False
+        Me.txtListIndex.WordWrap = False
         '
         'btnUpdate
         '

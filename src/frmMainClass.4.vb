@@ -166,7 +166,7 @@ Partial Public Class frmMainClass
                 Else
                     SurveyQ(aNumber).QType = r.ReadInt32
                 End If
-                SurveyQ(aNumber).Checkbox = r.ReadBoolean 'Checkbox Click Event
+                SurveyQ(aNumber).CheckBox = r.ReadBoolean 'Checkbox Click Event
                 SurveyQ(aNumber).AdminPage = r.ReadBoolean  'Is follow up page to admin question
 
                 SurveyQ(aNumber).PageBrk = r.ReadBoolean  'Admin Checkbox Click Event
@@ -519,7 +519,7 @@ Partial Public Class frmMainClass
                 Case QType.FillIn
                         cbxQType.Text = "Fill-In"
             End Select
-            cbxContinue.Checked = SurveyQ(CurrentQuestion).Checkbox
+            cbxContinue.Checked = SurveyQ(CurrentQuestion).CheckBox
             cbxAdmin.Checked = SurveyQ(CurrentQuestion).AdminPage
             ' Admin is allowed only on question 1 or right after an admin page.
             If (CurrentQuestion > 1 And SurveyQ(CurrentQuestion - 1).AdminPage) Or CurrentQuestion = 1 Then
@@ -586,7 +586,7 @@ Partial Public Class frmMainClass
                 Case QType.FillIn
                         cbxQType.Text = "Fill-In"
             End Select
-            cbxContinue.Checked = SurveyQ(CurrentQuestion).Checkbox
+            cbxContinue.Checked = SurveyQ(CurrentQuestion).CheckBox
             cbxAdmin.Checked = SurveyQ(CurrentQuestion).AdminPage
             ' After the increment CurrentQuestion is at least 1. Moving from 0 to 1 checks the
             ' slot 0 placeholder, which Close marks as an admin page.

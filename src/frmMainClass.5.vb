@@ -110,11 +110,11 @@ Partial Public Class frmMainClass
 		SurveyQ(CurrentQuestion).AdminPage = cbxAdmin.Checked
 	End Sub
 	Private Sub cbxList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxList.SelectedIndexChanged
-        ' TextBox1 holds the zero-based list selection as text. Answer slots are one-based, so
+        ' txtListIndex holds the zero-based list selection as text. Answer slots are one-based, so
         ' every use adds 1: the third item (2) maps to slot 3. -1 means nothing is selected.
-        TextBox1.Text = cbxList.SelectedIndex
-        cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(Val(TextBox1.Text) + 1)
-		txtValueList.Text = SurveyQ(CurrentQuestion).AnswerValue(Val(TextBox1.Text) + 1)
+        txtListIndex.Text = cbxList.SelectedIndex
+        cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(Val(txtListIndex.Text) + 1)
+		txtValueList.Text = SurveyQ(CurrentQuestion).AnswerValue(Val(txtListIndex.Text) + 1)
 	End Sub
 	Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
 		If cbxList.Text = "" Then
@@ -150,28 +150,28 @@ Partial Public Class frmMainClass
 			Dim i As Integer
 			' Shifts every later answer down one slot over the deleted one, stopping at index - 1.
 			' The last slot keeps its old data, but the decremented index puts it out of range.
-			' Example: with 4 answers, deleting the second (TextBox1 = 1) copies slots 3 and 4
+			' Example: with 4 answers, deleting the second (txtListIndex = 1) copies slots 3 and 4
 			' into 2 and 3, and index becomes 3.
-			For i = Val(TextBox1.Text) + 1 To SurveyQ(CurrentQuestion).index - 1
+			For i = Val(txtListIndex.Text) + 1 To SurveyQ(CurrentQuestion).index - 1
 				SurveyQ(CurrentQuestion)(i) = SurveyQ(CurrentQuestion)(i + 1)
 				SurveyQ(CurrentQuestion).AnswerNext(i) = SurveyQ(CurrentQuestion).AnswerNext(i + 1)
                 SurveyQ(CurrentQuestion).AnswerValue(i) = SurveyQ(CurrentQuestion).AnswerValue(i + 1)
 			Next
-			cbxList.Items.RemoveAt(Int(TextBox1.Text))
+			cbxList.Items.RemoveAt(Int(txtListIndex.Text))
 			SurveyQ(CurrentQuestion).index = SurveyQ(CurrentQuestion).index - 1
 			' Derived from the text box rather than intAnswers, so the two must agree before
 			' deleting.
 			intAnswers(CurrentQuestion) = Str(Val(txtAnswers.Text) - 1)
 			txtAnswers.Text = intAnswers(CurrentQuestion)
             ' -1 marks no selection, so btnUpdate does nothing until an item is picked again.
-            TextBox1.Text = -1
+            txtListIndex.Text = -1
 		ElseIf cbxList.Items.Count = 1 Then
 			' The last remaining item is blanked, not removed, so item 0 always exists; btnAdd
 			' treats a blank item 0 as the first answer still being entered. With more items and
 			' none selected, nothing is deleted.
 			cbxList.Items.Item(0) = ""
 			SurveyQ(CurrentQuestion)(1) = ""
-            TextBox1.Text = -1
+            txtListIndex.Text = -1
 			txtValueList.Text = ""
 		End If
 		cbxNextQList.SelectedIndex = -1
@@ -180,9 +180,9 @@ Partial Public Class frmMainClass
 	Private Sub btnUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         ' Only the text of the selected answer changes; its next question and value stay as they
         ' were.
-        If Val(TextBox1.Text) > -1 Then
-            cbxList.Items.Item(Val(TextBox1.Text)) = cbxList.Text
-            SurveyQ(CurrentQuestion)(Val(TextBox1.Text) + 1) = cbxList.Text
+        If Val(txtListIndex.Text) > -1 Then
+            cbxList.Items.Item(Val(txtListIndex.Text)) = cbxList.Text
+            SurveyQ(CurrentQuestion)(Val(txtListIndex.Text) + 1) = cbxList.Text
             cbxList.Update()
         End If
         cbxList.Focus()
@@ -190,16 +190,16 @@ Partial Public Class frmMainClass
 	Private Sub cbxNextQList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxNextQList.SelectedIndexChanged
         ' Links and values are written only while a list item is selected.
         If cbxList.SelectedIndex > -1 Then
-            SurveyQ(CurrentQuestion).AnswerNext(Val(TextBox1.Text) + 1) = cbxNextQList.SelectedIndex
+            SurveyQ(CurrentQuestion).AnswerNext(Val(txtListIndex.Text) + 1) = cbxNextQList.SelectedIndex
         End If
     End Sub
 	Private Sub txtValueList_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtValueList.TextChanged
 		If cbxList.SelectedIndex > -1 Then
 			' An empty value is stored as "N/A" rather than as an empty string.
 			If txtValueList.Text = "" Then
-                SurveyQ(CurrentQuestion).AnswerValue(Val(TextBox1.Text) + 1) = "N/A"
+                SurveyQ(CurrentQuestion).AnswerValue(Val(txtListIndex.Text) + 1) = "N/A"
 			Else
-                SurveyQ(CurrentQuestion).AnswerValue(Val(TextBox1.Text) + 1) = txtValueList.Text
+                SurveyQ(CurrentQuestion).AnswerValue(Val(txtListIndex.Text) + 1) = txtValueList.Text
 			End If
 		End If
 	End Sub
@@ -223,7 +223,7 @@ Partial Public Class frmMainClass
             SurveyQ(CurrentQuestion)(i + 1) = l                                         'replace it below
             SurveyQ(CurrentQuestion).AnswerNext(i + 1) = j
             SurveyQ(CurrentQuestion).AnswerValue(i + 1) = k
-            ' Changing the selection fires cbxList_SelectedIndexChanged, which points TextBox1 at
+            ' Changing the selection fires cbxList_SelectedIndexChanged, which points txtListIndex at
             ' the moved item before its link and value are shown.
             cbxList.SelectedIndex = i - 1                                     'keep it selected
             cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(i)
@@ -334,7 +334,7 @@ Partial Public Class frmMainClass
 		ShowQID = cbxQID.Checked
 	End Sub
 
-    Private Sub mnuFileprint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click
+    Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click
         PrintDialog1.Document = thePrintDocument
         ' Margins are in hundredths of an inch, so 100 is one inch.
         PrintDialog1.Document.DefaultPageSettings.Margins.Bottom = 100

@@ -331,7 +331,7 @@ Partial Public Class frmMainClass
                 Next
 
                 cbxList.SelectedIndex = -1
-                Me.TextBox1.Text = "-1"
+                Me.txtListIndex.Text = "-1"
                 ' The list defaults to position CurrentQuestion, which is the question after this
                 ' one. For example, CurrentQuestion = 4 selects SurveyQ(5).QID. The last question's
                 ' answers lead nowhere, so it selects position 0.

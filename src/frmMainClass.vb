@@ -11,7 +11,7 @@ Partial Public Class frmMainClass
     ''' one of these controls at run time moves its handlers to the new instance.
     ''' </summary>
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtListIndex As System.Windows.Forms.TextBox
     Friend WithEvents btnNext As System.Windows.Forms.Button
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents TabMultipleChoice As System.Windows.Forms.TabControl
@@ -101,8 +101,8 @@ Partial Public Class frmMainClass
     Friend WithEvents txtQNum As System.Windows.Forms.TextBox
     Friend WithEvents mnuEditPaste As System.Windows.Forms.MenuItem
     Friend WithEvents mnuEditInsert As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFileSep1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFileSep2 As System.Windows.Forms.MenuItem
     Friend WithEvents cbxNextQNotSure As System.Windows.Forms.ComboBox
     Friend WithEvents lblNotSure As System.Windows.Forms.Label
     Friend WithEvents mnuEditDelete As System.Windows.Forms.MenuItem
@@ -136,7 +136,7 @@ Partial Public Class frmMainClass
     Friend WithEvents Label38 As System.Windows.Forms.Label
     Friend WithEvents btnGo As System.Windows.Forms.Button
     Friend WithEvents cbxQID As System.Windows.Forms.CheckBox
-    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFileSep3 As System.Windows.Forms.MenuItem
     Friend WithEvents thePrintDocument As System.Drawing.Printing.PrintDocument
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
     Friend WithEvents PrintPreviewDialog1 As System.Windows.Forms.PrintPreviewDialog
