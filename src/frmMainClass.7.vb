@@ -10,14 +10,11 @@ Partial Public Class frmMainClass
                     ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
                     Handles thePrintDocument.PrintPage
 
-        Dim lLinesPerPage As Single = 0
         Dim Col, LineCount As Single
         Dim lcolumn As Integer = 1
         Dim i As Integer
-        Dim lLeftMargin As Single = e.MarginBounds.Left
         Dim lTopMargin As Single = e.MarginBounds.Top
-        Dim lRightMargin As Single = e.MarginBounds.Width
-        Dim lBottomMargin As Single = e.MarginBounds.Height
+        Dim lMarginHeight As Single = e.MarginBounds.Height
         Dim cornerX, cornerY As Single
 
         Dim IndentAmount, CheckBoxIndent, CheckBoxSize As Single
@@ -31,7 +28,7 @@ Partial Public Class frmMainClass
         ' The right-to-left flag right-aligns text in its rectangle. It is used for the page
         ' number and the answer values.
         Dim curPrintSF As New StringFormat(StringFormatFlags.DirectionRightToLeft) ' Declare STringformat Object for curPrint
-        Dim Curr_Page_Size As System.Drawing.SizeF
+        Dim textSize As System.Drawing.SizeF
 
         printFont = New Font("Arial", 12)
         boldFont = New Font("Arial", 12, FontStyle.Bold)
@@ -44,11 +41,11 @@ Partial Public Class frmMainClass
         ' CheckBoxIndent is the width of four digits, room for an answer value, and CheckBoxSize
         ' is half a text line. IndentAmount adds the width of "__ " so answer text starts past the
         ' value and its box.
-        Curr_Page_Size = e.Graphics.MeasureString("0000", printFont)
-        CheckBoxIndent = Curr_Page_Size.Width
-        CheckBoxSize = Curr_Page_Size.Height / 2
-        Curr_Page_Size = e.Graphics.MeasureString("__ ", printFont)
-        IndentAmount = Curr_Page_Size.Width + CheckBoxIndent
+        textSize = e.Graphics.MeasureString("0000", printFont)
+        CheckBoxIndent = textSize.Width
+        CheckBoxSize = textSize.Height / 2
+        textSize = e.Graphics.MeasureString("__ ", printFont)
+        IndentAmount = textSize.Width + CheckBoxIndent
         Col = rectF.Width + 25
         ' pageNum and printQuestion live outside this handler and carry over between pages, so
         ' each page resumes at the next unprinted question. Both need resetting before a new print
@@ -67,11 +64,11 @@ Partial Public Class frmMainClass
         End If
         Do While lcolumn <= 2
         rectF.Y = e.MarginBounds.Top
-        ' lBottomMargin holds the margin height, so top plus height is the bottom edge. A question
+        ' lMarginHeight is the margin height, so top plus height is the bottom edge. A question
         ' is placed while its end stays within two box sizes past that edge. Example: top 100,
         ' height 900 and box size 9 allow an end up to 1018. A question taller than that is placed
         ' at the top of a column, so printing still moves on.
-        Do While ((lBottomMargin + lTopMargin + (CheckBoxSize * 2)) >= (rectF.Y + LineCount) Or rectF.Y = lTopMargin) And printQuestion <= intQuestions
+        Do While ((lMarginHeight + lTopMargin + (CheckBoxSize * 2)) >= (rectF.Y + LineCount) Or rectF.Y = lTopMargin) And printQuestion <= intQuestions
             ' Column 2 starts Col + 5 past the left margin, just right of the divider drawn at the
             ' centre.
             rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col + 5))
@@ -97,21 +94,21 @@ Partial Public Class frmMainClass
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
                     e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                 Case QType.MultipleChoiceChooseMultiple ' Multiple Choice Choose Multiple
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
                     e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * Col) + IndentAmount
                 Case QType.MatrixColumnHeader
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
@@ -123,33 +120,33 @@ Partial Public Class frmMainClass
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
                     e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * Col) + IndentAmount
                 Case QType.List ' Droplist
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
                     e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * Col) + IndentAmount
                 Case QType.FillIn
                     e.Graphics.DrawString(Str(SurveyQ(printQuestion).QNumber) & ")", printFont, myBrush, rectF)
                     rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col) + CheckBoxIndent)
                     rectF.Width = Col - CheckBoxIndent
                     e.Graphics.DrawString(SurveyQ(printQuestion).QText, printFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QText, printFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     e.Graphics.DrawString(SurveyQ(printQuestion).QID, boldFont, myBrush, rectF)
-                    Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
-                    rectF.Y += Curr_Page_Size.Height + (CheckBoxSize / 2)
+                    textSize = e.Graphics.MeasureString(SurveyQ(printQuestion).QID, boldFont, Col - CheckBoxIndent)
+                    rectF.Y += textSize.Height + (CheckBoxSize / 2)
                     ' The fill-in answer box is 200 units wide and two box sizes high, below the
                     ' QID.
                     e.Graphics.DrawRectangle(myPen, rectF.X, rectF.Y, 200, (CheckBoxSize * 2))
@@ -171,8 +168,8 @@ Partial Public Class frmMainClass
                             ' stored one below the question they lead to.
                             e.Graphics.DrawString(SurveyQ(printQuestion)(i) & "  ->" & SurveyQ(SurveyQ(printQuestion).AnswerNext(i) + 1).QID, printFont, myBrush, rectF)
                         End If
-                        Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion)(i), printFont, Col - IndentAmount)
-                        rectF.Y = rectF.Y + Curr_Page_Size.Height
+                        textSize = e.Graphics.MeasureString(SurveyQ(printQuestion)(i), printFont, Col - IndentAmount)
+                        rectF.Y = rectF.Y + textSize.Height
                     Next i
                 Case QType.MultipleChoiceChooseMultiple
                     For i = 1 To SurveyQ(printQuestion).index
@@ -189,8 +186,8 @@ Partial Public Class frmMainClass
                             ' k + 1.
                             e.Graphics.DrawString(SurveyQ(printQuestion)(i) & "  ->" & SurveyQ(SurveyQ(printQuestion).AnswerNext(i) + 1).QID, printFont, myBrush, rectF)
                         End If
-                        Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion)(i), printFont, Col - IndentAmount)
-                        rectF.Y = rectF.Y + Curr_Page_Size.Height
+                        textSize = e.Graphics.MeasureString(SurveyQ(printQuestion)(i), printFont, Col - IndentAmount)
+                        rectF.Y = rectF.Y + textSize.Height
                     Next i
                 Case QType.List
                     For i = 1 To SurveyQ(printQuestion).index
@@ -205,8 +202,8 @@ Partial Public Class frmMainClass
                             ' Same jump rule: a target k names question k + 1.
                             e.Graphics.DrawString(SurveyQ(printQuestion)(i) & "  ->" & SurveyQ(SurveyQ(printQuestion).AnswerNext(i) + 1).QID, printFont, myBrush, rectF)
                         End If
-                        Curr_Page_Size = e.Graphics.MeasureString(SurveyQ(printQuestion)(i), printFont, Col - IndentAmount)
-                        rectF.Y = rectF.Y + Curr_Page_Size.Height
+                        textSize = e.Graphics.MeasureString(SurveyQ(printQuestion)(i), printFont, Col - IndentAmount)
+                        rectF.Y = rectF.Y + textSize.Height
                     Next i
                     ' The list box spans two box sizes per answer and ends at the current Y. Its
                     ' top row gets its own box and a filled triangle 6 units wide and 3 high near
@@ -230,7 +227,6 @@ Partial Public Class frmMainClass
             ' The next question starts after this one's measured height plus two box sizes, since
             ' LineCount already holds one.
             rectF.Y = cornerY + LineCount + CheckBoxSize
-            lLinesPerPage = lLinesPerPage + 1
             printQuestion = printQuestion + 1
             If printQuestion <= intQuestions Then
                 LineCount = GetLineCount(printQuestion, Col, CheckBoxIndent, IndentAmount, printFont, e) + CheckBoxSize
