@@ -331,9 +331,7 @@ Public Class Question
         Return m_Sound.PlayNoStop
     End Function
     Public Function QuePlay() As Integer
-        Dim q As Integer
-        q = m_Sound.QuePlay
-        Return q
+        Return m_Sound.QuePlay
     End Function
     Public Sub StopPlay()
         m_Sound.StopPlay()

@@ -51,7 +51,7 @@ Public Class Sound
     End Sub
     Public Sub New(ByVal stream As Stream)
         ReDim m_soundBytes(CInt(stream.Length))
-        stream.Read(m_soundBytes, 0, Fix(stream.Length))
+        stream.Read(m_soundBytes, 0, CInt(stream.Length))
         ' A Nothing name makes every play method use the memory branch.
         Me.m_fileName = Nothing
     End Sub
@@ -60,28 +60,28 @@ Public Class Sound
     Public Function Play() As Integer
         ' SND_ASYNC returns at once and cuts off any sound already playing.
         If Not (m_fileName Is Nothing) Then _
-            Return WCE_PlaySound(m_fileName, IntPtr.Zero, Fix(Flags.SND_FILENAME Or Flags.SND_ASYNC))
-        Return WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Fix(Flags.SND_MEMORY Or Flags.SND_ASYNC))
+            Return WCE_PlaySound(m_fileName, IntPtr.Zero, Flags.SND_FILENAME Or Flags.SND_ASYNC)
+        Return WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Flags.SND_MEMORY Or Flags.SND_ASYNC)
     End Function
     Public Function PlayNoStop() As Integer
         ' Without SND_ASYNC this call blocks until the sound finishes.
         If Not (m_fileName Is Nothing) Then _
-            Return WCE_PlaySound(m_fileName, IntPtr.Zero, Fix(Flags.SND_FILENAME))
-        Return WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Fix(Flags.SND_MEMORY))
+            Return WCE_PlaySound(m_fileName, IntPtr.Zero, Flags.SND_FILENAME)
+        Return WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Flags.SND_MEMORY)
     End Function
     Public Function QuePlay() As Integer
         ' With SND_NOSTOP the call fails instead of interrupting a sound already playing.
         If Not (m_fileName Is Nothing) Then _
-            Return WCE_PlaySound(m_fileName, IntPtr.Zero, Fix(Flags.SND_FILENAME Or Flags.SND_NOSTOP))
-        Return WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Fix(Flags.SND_MEMORY Or Flags.SND_NOSTOP))
+            Return WCE_PlaySound(m_fileName, IntPtr.Zero, Flags.SND_FILENAME Or Flags.SND_NOSTOP)
+        Return WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Flags.SND_MEMORY Or Flags.SND_NOSTOP)
     End Function
     'Stops any sound from playing.
     Public Sub StopPlay()
         ' An empty name is not Nothing, so it still takes the file branch.
         If Not (m_fileName Is Nothing) Then
-            WCE_PlaySound(Nothing, IntPtr.Zero, Fix(Flags.SND_FILENAME Or Flags.SND_PURGE Or Flags.SND_ASYNC))
+            WCE_PlaySound(Nothing, IntPtr.Zero, Flags.SND_FILENAME Or Flags.SND_PURGE Or Flags.SND_ASYNC)
         Else
-            WCE_PlaySoundBytes(Nothing, IntPtr.Zero, Fix(Flags.SND_MEMORY Or Flags.SND_PURGE Or Flags.SND_ASYNC))
+            WCE_PlaySoundBytes(Nothing, IntPtr.Zero, Flags.SND_MEMORY Or Flags.SND_PURGE Or Flags.SND_ASYNC)
         End If
     End Sub
 End Class

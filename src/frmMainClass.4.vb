@@ -89,7 +89,7 @@ Partial Public Class frmMainClass
         Dim result As DialogResult
         Dim aString, sArray() As String
 
-        Dim aNumber, bNumber, aList As Integer
+        Dim aNumber, aList As Integer
         OpenFileDialog1.Filter = "VALNOLIX Survey files (*.svy)|*.svy|All files (*.*)|*.*"
         OpenFileDialog1.FilterIndex = 1
 
@@ -131,11 +131,10 @@ Partial Public Class frmMainClass
 
             ' Questions use slots 1 to intQuestions, and Preserve keeps the slot 0 placeholder.
             ReDim Preserve SurveyQ(intQuestions)
-            bNumber = intQuestions
-            ReDim intAnswers(bNumber)
+            ReDim intAnswers(intQuestions)
             ' The reads below follow the file layout field by field; reading one field out of
             ' order shifts every later read.
-            For aNumber = 1 To bNumber
+            For aNumber = 1 To intQuestions
                 aString = r.ReadString
                 SurveyQ(aNumber) = New Question(aString, aNumber)
 

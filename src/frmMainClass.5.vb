@@ -127,7 +127,7 @@ Partial Public Class frmMainClass
 				SurveyQ(CurrentQuestion)(1) = cbxList.Text
                 ' A new answer's next question starts as the current question, which selects the
                 ' question after it; the last question's answers lead nowhere (0).
-                SurveyQ(CurrentQuestion).AnswerNext(1) = Str(CurrentQuestion Mod intQuestions)
+                SurveyQ(CurrentQuestion).AnswerNext(1) = CurrentQuestion Mod intQuestions
                 SurveyQ(CurrentQuestion).AnswerValue(1) = cbxList.Text
 			Else 'otherwise add a new answer
 				cbxList.Items.Add(cbxList.Text)
@@ -137,9 +137,9 @@ Partial Public Class frmMainClass
 				SurveyQ(CurrentQuestion).index = intAnswers(CurrentQuestion)
 				txtAnswers.Text = intAnswers(CurrentQuestion)
 				txtValueList.Text = ""
-				SurveyQ(CurrentQuestion)((intAnswers(CurrentQuestion))) = cbxList.Text
-                SurveyQ(CurrentQuestion).AnswerNext((intAnswers(CurrentQuestion))) = Str(CurrentQuestion Mod intQuestions)
-                SurveyQ(CurrentQuestion).AnswerValue((intAnswers(CurrentQuestion))) = cbxList.Text
+				SurveyQ(CurrentQuestion)(intAnswers(CurrentQuestion)) = cbxList.Text
+                SurveyQ(CurrentQuestion).AnswerNext(intAnswers(CurrentQuestion)) = CurrentQuestion Mod intQuestions
+                SurveyQ(CurrentQuestion).AnswerValue(intAnswers(CurrentQuestion)) = cbxList.Text
 			End If
 			cbxNextQList.SelectedIndex = SurveyQ(CurrentQuestion).AnswerNext(intAnswers(CurrentQuestion))
 			cbxList.Focus()
@@ -161,7 +161,7 @@ Partial Public Class frmMainClass
 			SurveyQ(CurrentQuestion).index = SurveyQ(CurrentQuestion).index - 1
 			' Derived from the text box rather than intAnswers, so the two must agree before
 			' deleting.
-			intAnswers(CurrentQuestion) = Str(Val(txtAnswers.Text) - 1)
+			intAnswers(CurrentQuestion) = Val(txtAnswers.Text) - 1
 			txtAnswers.Text = intAnswers(CurrentQuestion)
             ' -1 marks no selection, so btnUpdate does nothing until an item is picked again.
             txtListIndex.Text = -1
