@@ -15,8 +15,9 @@ Partial Public Class frmMainClass
         gpbLabel.Visible = False
         gpbFillIn.Visible = False
         gpbList.Visible = False
+        ' The type list holds the types in QType order, so its index is the QType.
         Select Case cbxQType.SelectedIndex
-            Case 0 'Section Header
+            Case QType.SectionHeader
                 SurveyQ(CurrentQuestion).QType = QType.SectionHeader
                 ' Section headers and labels always have exactly one answer. The text goes in
                 ' Answer(1) and the branch in AnswerNext(1).
@@ -41,7 +42,7 @@ Partial Public Class frmMainClass
                 lblSizeBold.Text = txtQuestionText.Text
                 btnLogic.Enabled = False
                 SurveyQ(CurrentQuestion).LogicQ = -1 'No Logic Yet
-            Case 1 'Label
+            Case QType.Label
                 SurveyQ(CurrentQuestion).QType = QType.Label
                 intAnswers(CurrentQuestion) = 1
                 txtAnswers.Text = intAnswers(CurrentQuestion)
@@ -59,7 +60,7 @@ Partial Public Class frmMainClass
                 lblSize.Text = txtQuestionText.Text
                 btnLogic.Enabled = False
                 SurveyQ(CurrentQuestion).LogicQ = -1 'No Logic Yet
-            Case 2 'Multiple Choice Choose One
+            Case QType.MultipleChoiceChooseOne
                 'Display Continue Matrix Checkbox
                 cbxContinue.Visible = True
                 cbxContinue.Text = "Continue Matrix"
@@ -128,7 +129,7 @@ Partial Public Class frmMainClass
                 ' Logic set earlier for this question is kept when its view is rebuilt, as for
                 ' True/False and List.
                 btnLogic.Enabled = True
-            Case 3 'Multiple Choice Choose All that Apply
+            Case QType.MultipleChoiceChooseMultiple
                 'Display Continue Matrix Checkbox
                 cbxContinue.Visible = True
                 cbxContinue.Text = "Continue Matrix"
@@ -192,7 +193,7 @@ Partial Public Class frmMainClass
                 btnLogic.Enabled = True
             ' A matrix header sets the answer count that the following Continue Matrix questions
             ' share.
-            Case 4 'Matrix Column Header
+            Case QType.MatrixColumnHeader
                 txtQuestions.Enabled = False
                 txtAnswers.Enabled = True
                 txtAnswers.Text = intAnswers(CurrentQuestion)
@@ -241,7 +242,7 @@ Partial Public Class frmMainClass
                 lblSize.Text = txtQuestionText.Text
                 btnLogic.Enabled = False
                 SurveyQ(CurrentQuestion).LogicQ = -1 'No Logic Yet
-            Case 5 ' True False
+            Case QType.TrueFalse
                 SurveyQ(CurrentQuestion).QType = QType.TrueFalse
 
                 'See if the checkbox has been selected to see if you need to change the number of answers to 3
@@ -313,7 +314,7 @@ Partial Public Class frmMainClass
                 txtAnswers.Enabled = False
                 lblSize.Text = txtQuestionText.Text
                 btnLogic.Enabled = True
-            Case 6 'List
+            Case QType.List
                 SurveyQ(CurrentQuestion).QType = QType.List
                 ' Unlike the other types, List takes its answer count from the stored index rather
                 ' than setting the index from the count.
@@ -341,7 +342,7 @@ Partial Public Class frmMainClass
                 gpbList.Visible = True
                 txtAnswers.Enabled = False
                 btnLogic.Enabled = True
-            Case 7 'Fill In
+            Case QType.FillIn
                 SurveyQ(CurrentQuestion).QType = QType.FillIn
                 intAnswers(CurrentQuestion) = 1
                 SurveyQ(CurrentQuestion).index = intAnswers(CurrentQuestion)
