@@ -1,6 +1,0 @@
-Partial Public Class frmMainClass
-    Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-#End Region
-End Class
