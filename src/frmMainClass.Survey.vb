@@ -10,7 +10,7 @@ Partial Public Class frmMainClass
                     ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
                     Handles thePrintDocument.PrintPage
 
-        Dim Col, LineCount As Single
+        Dim Col, QuestionHeight As Single
         Dim lcolumn As Integer = 1
         Dim i As Integer
         Dim lTopMargin As Single = e.MarginBounds.Top
@@ -55,12 +55,12 @@ Partial Public Class frmMainClass
             CSng(e.MarginBounds.Left + e.MarginBounds.Width / 2), e.MarginBounds.Top + e.MarginBounds.Height)
         e.Graphics.DrawString(CStr(pageNum), printFont, myBrush, e.MarginBounds.Right - 12, e.MarginBounds.Top / 2, curPrintSF)
         e.Graphics.DrawString(SurveyTitle, printFont, myBrush, e.MarginBounds.Left, e.MarginBounds.Top / 2)
-        ' LineCount is the measured height of the next question plus one box size. It is 0 once
+        ' QuestionHeight is the measured height of the next question plus one box size. It is 0 once
         ' every question is printed.
         If printQuestion <= intQuestions Then
-            LineCount = GetLineCount(printQuestion, Col, CheckBoxIndent, IndentAmount, printFont, e) + CheckBoxSize
+            QuestionHeight = GetQuestionHeight(printQuestion, Col, CheckBoxIndent, IndentAmount, printFont, e) + CheckBoxSize
         Else
-            LineCount = 0
+            QuestionHeight = 0
         End If
         Do While lcolumn <= 2
         rectF.Y = e.MarginBounds.Top
@@ -68,11 +68,11 @@ Partial Public Class frmMainClass
         ' is placed while its end stays within two box sizes past that edge. Example: top 100,
         ' height 900 and box size 9 allow an end up to 1018. A question taller than that is placed
         ' at the top of a column, so printing still moves on.
-        Do While ((lMarginHeight + lTopMargin + (CheckBoxSize * 2)) >= (rectF.Y + LineCount) Or rectF.Y = lTopMargin) And printQuestion <= intQuestions
+        Do While ((lMarginHeight + lTopMargin + (CheckBoxSize * 2)) >= (rectF.Y + QuestionHeight) Or rectF.Y = lTopMargin) And printQuestion <= intQuestions
             ' Column 2 starts Col + 5 past the left margin, just right of the divider drawn at the
             ' centre.
             rectF.X = e.MarginBounds.Left + ((lcolumn - 1) * (Col + 5))
-            rectF.Height = LineCount
+            rectF.Height = QuestionHeight
             rectF.Width = Col + 25
             cornerY = rectF.Y
             cornerX = rectF.X
@@ -225,13 +225,13 @@ Partial Public Class frmMainClass
             End Select
 
             ' The next question starts after this one's measured height plus two box sizes, since
-            ' LineCount already holds one.
-            rectF.Y = cornerY + LineCount + CheckBoxSize
+            ' QuestionHeight already holds one.
+            rectF.Y = cornerY + QuestionHeight + CheckBoxSize
             printQuestion = printQuestion + 1
             If printQuestion <= intQuestions Then
-                LineCount = GetLineCount(printQuestion, Col, CheckBoxIndent, IndentAmount, printFont, e) + CheckBoxSize
+                QuestionHeight = GetQuestionHeight(printQuestion, Col, CheckBoxIndent, IndentAmount, printFont, e) + CheckBoxSize
             Else
-                LineCount = 0
+                QuestionHeight = 0
             End If
         Loop
 
@@ -258,7 +258,7 @@ Partial Public Class frmMainClass
     ''' drawing in thePrintDocument_PrintPage. Single widths passed in are converted to Integer.
     ''' Types not listed here return 0.
     ''' </summary>
-    Public Function GetLineCount(ByRef q As Integer, ByRef colWidth As Integer, ByRef indent1 As Integer, ByRef indent2 As Integer, ByRef printFont As Font, ByVal e As System.Drawing.Printing.PrintPageEventArgs) As Single
+    Public Function GetQuestionHeight(ByRef q As Integer, ByRef colWidth As Integer, ByRef indent1 As Integer, ByRef indent2 As Integer, ByRef printFont As Font, ByVal e As System.Drawing.Printing.PrintPageEventArgs) As Single
         Dim curSize As SizeF
         Dim Qfont As New Font("Arial", 12, FontStyle.Bold)
         Dim i As Integer
@@ -266,28 +266,28 @@ Partial Public Class frmMainClass
         Select Case SurveyQ(q).QType
             Case QType.SectionHeader
                 curSize = e.Graphics.MeasureString(SurveyQ(q).QText, Qfont, colWidth)
-                GetLineCount = curSize.Height + (Qfont.Height / 2)
+                GetQuestionHeight = curSize.Height + (Qfont.Height / 2)
             Case QType.Label
                 curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
-                GetLineCount = curSize.Height
+                GetQuestionHeight = curSize.Height
             Case QType.MultipleChoiceChooseOne, QType.MultipleChoiceChooseMultiple, QType.TrueFalse, QType.List
                 curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
-                GetLineCount = curSize.Height
+                GetQuestionHeight = curSize.Height
                 For i = 1 To SurveyQ(q).index
                     ' Answers are measured at colWidth - indent2, the same width the print routine
                     ' wraps them at.
                     curSize = e.Graphics.MeasureString(SurveyQ(q)(i), printFont, colWidth - indent2)
-                    GetLineCount = GetLineCount + curSize.Height
+                    GetQuestionHeight = GetQuestionHeight + curSize.Height
                 Next i
                 ' One bold line is added for the QID printed under the question text.
-                GetLineCount = GetLineCount + Qfont.Height
+                GetQuestionHeight = GetQuestionHeight + Qfont.Height
             Case QType.MatrixColumnHeader
                 curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
-                GetLineCount = curSize.Height
+                GetQuestionHeight = curSize.Height
             Case QType.FillIn
                 curSize = e.Graphics.MeasureString(SurveyQ(q).QText, printFont, colWidth - indent1)
                 ' Two and a half bold lines cover the QID and the answer box below it.
-                GetLineCount = curSize.Height + Qfont.Height * 2.5
+                GetQuestionHeight = curSize.Height + Qfont.Height * 2.5
 
         End Select
         Qfont.Dispose()
